@@ -479,6 +479,9 @@ Public Class ToolCodes
                 Dim ctt As New TranscodeTool
                 Dim drTranscodeResult As DialogResult
 
+                Dim tiOld As ToolInfo = ctsiToolSetupInfo(dgToolCodes.SelectedRows(0).Index)
+
+                ctt.OriginalToolNumber = tiOld.ToolNumber
                 ctt.FirstUnusedToolNumber = C.FindFirstUnusedToolNumber(ctsiToolSetupInfo).ToolNumber
                 drTranscodeResult = ctt.ShowDialog
 
@@ -489,6 +492,35 @@ Public Class ToolCodes
                         ' The argument is the new tool number followed by the one-based rows to
                         ' move, joined with "|". New tool 12 for rows 3 and 5 gives "12|3|5".
                         Dim intNewToolNumber As Integer = CInt(ctt.txtNewToolNumber.Text)
+                        Dim tiNew As ToolInfo = Nothing
+
+                        For Each ti As ToolInfo In ctsiToolSetupInfo
+                            If ti.ToolNumber = intNewToolNumber Then tiNew = ti
+                        Next ti
+
+                        ' A new number that is already in use asks whose parameters the tool keeps,
+                        ' or moves it to the first unused number instead.
+                        If tiNew IsNot Nothing AndAlso (tiNew.DrillCount <> 0 OrElse tiNew.RoutCount <> 0) Then
+
+                            Dim dtc As New DuplicateToolCode
+                            dtc.OldTool = tiOld
+                            dtc.NewTool = tiNew
+                            dtc.FirstUnusedTool = C.FindFirstUnusedToolNumber(ctsiToolSetupInfo)
+                            dtc.Units = cboUnits.SelectedItem.ToString
+
+                            If dtc.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
+
+                            If dtc.optMapToFirstUnused.Checked Then
+                                intNewToolNumber = dtc.FirstUnusedTool.ToolNumber
+                            ElseIf dtc.optMapNewToOld.Checked Then
+                                tiNew.Type = tiOld.Type
+                                tiNew.Diameter = tiOld.Diameter
+                                Dim strTable As String = GetToolInfoFromForm()
+                                If strTable <> "Error" Then CAMRequest.Invoke(1, strTable)
+                            End If
+
+                        End If
+
                         Dim strNewToolNumber As String = intNewToolNumber.ToString
 
                         For intIndex As Integer = 0 To dgToolCodes.SelectedRows.Count - 1
@@ -635,9 +667,9 @@ Public Class ToolCodes
 
                         If btn.Name = "btnCreateDrillReportFile_Append" Then
                             ' Op 7 appends the report to the chosen file, and op 8 replaces it.
-                            CAMRequest.Invoke(7, strFileNameToOutput)
+                            strConfirm = CAMRequest.Invoke(7, strFileNameToOutput)
                         Else
-                            CAMRequest.Invoke(8, strFileNameToOutput)
+                            strConfirm = CAMRequest.Invoke(8, strFileNameToOutput)
                         End If
 
                         If strConfirm <> "OK" Then
@@ -1159,7 +1191,7 @@ Public Class ToolCodes
 
                 Case 1
 
-                    If Not File.Exists(My.Settings.FeedAndSpeedProfilesDirectory + "\FR4_02_to_04") Then
+                    If Not File.Exists(My.Settings.FeedAndSpeedProfilesDirectory + "\FR4_02_to_04.fsp") Then
 
                         blnFileFound = False
                         Exit For
@@ -1168,7 +1200,7 @@ Public Class ToolCodes
 
                 Case 2
 
-                    If Not File.Exists(My.Settings.FeedAndSpeedProfilesDirectory + "\FR4_06_to_08") Then
+                    If Not File.Exists(My.Settings.FeedAndSpeedProfilesDirectory + "\FR4_06_to_08.fsp") Then
 
                         blnFileFound = False
                         Exit For
@@ -1177,7 +1209,7 @@ Public Class ToolCodes
 
                 Case 3
 
-                    If Not File.Exists(My.Settings.FeedAndSpeedProfilesDirectory + "\FR4_10") Then
+                    If Not File.Exists(My.Settings.FeedAndSpeedProfilesDirectory + "\FR4_10.fsp") Then
 
                         blnFileFound = False
                         Exit For
@@ -1186,7 +1218,7 @@ Public Class ToolCodes
 
                 Case 4
 
-                    If Not File.Exists(My.Settings.FeedAndSpeedProfilesDirectory + "\FR4_HITG") Then
+                    If Not File.Exists(My.Settings.FeedAndSpeedProfilesDirectory + "\FR4_HITG.fsp") Then
 
                         blnFileFound = False
                         Exit For

@@ -1,3 +1,5 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Runs a test's form work on a thread of its own with a message loop, plays the host with a
 ''' small tool table, and answers the modal dialogs that a click opens.
@@ -46,6 +48,15 @@ Friend Module Harness
         Answer(Of Form)(Sub(f) f.Close(), Function(f) f.GetType.Name = "MessageBoxForm")
     End Sub
 
+    ''' <summary>Answers the next Save or Open file dialog with the given file.</summary>
+    Friend Sub AnswerFileDialog(ByVal strFile As String)
+        Answer(Of Form)(Sub(f)
+                            Dim ctls As IEnumerable(Of Control) = f.Controls.Cast(Of Control)()
+                            ctls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = strFile
+                            ctls.OfType(Of Button).First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
+                        End Sub, Function(f) f.GetType.Name = "DialogForm")
+    End Sub
+
     ''' <summary>Profile folders of a fresh temporary directory, set in the settings.</summary>
     Friend Function FreshFolders() As String
         Dim strDir As String = Path.Combine(Path.GetTempPath, "toolsetup-" & Guid.NewGuid.ToString("N"))
@@ -69,6 +80,15 @@ Friend Module Harness
         Application.DoEvents()
         Return frm
     End Function
+
+    ''' <summary>Selects the rows and clicks the grid, as a user's click on the rows does.</summary>
+    Friend Sub SelectRows(ByVal frm As ToolCodes, ByVal ParamArray aintRows() As Integer)
+        frm.dgToolCodes.ClearSelection()
+        For Each intRow As Integer In aintRows
+            frm.dgToolCodes.Rows(intRow).Selected = True
+        Next
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.dgToolCodes, {EventArgs.Empty})
+    End Sub
 
     Friend Function Cell(ByVal frm As ToolCodes, ByVal intRow As Integer, ByVal intColumn As Integer) As String
         Return frm.dgToolCodes.Rows(intRow).Cells(intColumn).Value.ToString
