@@ -710,7 +710,7 @@ Public Class EditDrillEtchProfiles
         Dim dblColMaxDrillDiameter As Double = 0
         Dim dblMinDrillDiameter As Double = DEF_New.MinimumDiameter
         Dim dblMaxDrillDiameter As Double = DEF_New.MaximumDiameter
-        For intIndex As Integer = 0 To cdrDrillEtchFactors.Count - 2
+        For intIndex As Integer = 0 To cdrDrillEtchFactors.Count - 1
             defTemp = cdrDrillEtchFactors.Item(intIndex)
             dblColMinDrillDiameter = defTemp.MinimumDiameter
             dblColMaxDrillDiameter = defTemp.MaximumDiameter

@@ -241,8 +241,8 @@ Public Class EditFeedAndSpeedProfiles
                     ' The settings are saved before the file is written. If the write then fails,
                     ' the settings still point at the new name.
                     My.Settings.FeedAndSpeedProfilesDirectory = IO.Path.GetDirectoryName(sfdSaveFile.FileName)
-                    My.Settings.FeedAndSpeedProfileFileName = IO.Path.GetFileNameWithoutExtension(sfdSaveFile.FileName) & ".fsp"
-                    Dim strFileNameToSave As String = My.Settings.FeedAndSpeedProfilesDirectory & "\" & My.Settings.FeedAndSpeedProfileFileName
+                    My.Settings.FeedAndSpeedProfileFileName = IO.Path.GetFileNameWithoutExtension(sfdSaveFile.FileName)
+                    Dim strFileNameToSave As String = My.Settings.FeedAndSpeedProfilesDirectory & "\" & My.Settings.FeedAndSpeedProfileFileName & ".fsp"
                     My.Settings.Save()
                     SaveFeedAndSpeedProfile(strFileNameToSave)
                 End If

@@ -206,7 +206,7 @@ Public Class ToolCodes
 
                 For Each ti As ToolInfo In ctsiOriginalToolSetupInfo
 
-                    ctsiToolSetupInfo.Add(ti)
+                    ctsiToolSetupInfo.Add(ti.Copy)
 
                 Next ti
 
@@ -1082,7 +1082,7 @@ Public Class ToolCodes
 
         For Each ti In ctsiToolSetupInfo
 
-            ctsiOriginalToolSetupInfo.Add(ti)
+            ctsiOriginalToolSetupInfo.Add(ti.Copy)
 
         Next ti
 

@@ -22,4 +22,11 @@ Public Class ToolInfo
     Friend Property OriginalToolNumber() As Integer = 0
     Friend Property SwellTool() As Boolean = True
 
+    ''' <summary>
+    ''' A copy of this tool, so an original that is kept does not change with the working entry.
+    ''' </summary>
+    Friend Function Copy() As ToolInfo
+        Return CType(MemberwiseClone(), ToolInfo)
+    End Function
+
 End Class

@@ -81,13 +81,30 @@ Friend Module Harness
         Return frm
     End Function
 
+    ''' <summary>Raises a control's event through its protected On... method, as a user's action does.</summary>
+    Friend Sub Raise(ByVal target As Object, ByVal strMethod As String, ByVal args As EventArgs)
+        target.GetType.GetMethod(strMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).Invoke(target, {args})
+    End Sub
+
+    ''' <summary>The XML of the last op 1 the host was sent.</summary>
+    Friend Function LastTable(ByVal host As FakeHost) As Xml.XmlDocument
+        Dim xml As New Xml.XmlDocument
+        xml.LoadXml(host.Calls.Last(Function(c) c.StartsWith("1:")).Substring(2))
+        Return xml
+    End Function
+
+    ''' <summary>A field of tool n in an op 1 table.</summary>
+    Friend Function Field(ByVal xml As Xml.XmlDocument, ByVal intTool As Integer, ByVal strName As String) As String
+        Return xml.SelectSingleNode("//NewRow[ToolNumber='" & intTool & "']/" & strName).InnerText
+    End Function
+
     ''' <summary>Selects the rows and clicks the grid, as a user's click on the rows does.</summary>
     Friend Sub SelectRows(ByVal frm As ToolCodes, ByVal ParamArray aintRows() As Integer)
         frm.dgToolCodes.ClearSelection()
         For Each intRow As Integer In aintRows
             frm.dgToolCodes.Rows(intRow).Selected = True
         Next
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.dgToolCodes, {EventArgs.Empty})
+        Raise(frm.dgToolCodes, "OnClick", EventArgs.Empty)
     End Sub
 
     Friend Function Cell(ByVal frm As ToolCodes, ByVal intRow As Integer, ByVal intColumn As Integer) As String
