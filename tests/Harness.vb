@@ -13,40 +13,76 @@ Friend Module Harness
         "3" & vbTab & "Rout" & vbTab & "0.0930" & vbTab & "0" & vbTab & "14" & vbTab & "30" & vbTab & "40" & vbTab & "500" & vbTab & "0.005" & vbTab & "1000" & vbTab & "40" & vbCrLf &
         "1"
 
-    ''' <summary>Runs the action on an STA thread and rethrows what it threw.</summary>
+    ''' <summary>Dialogs still to answer, in the order they are expected to open.</summary>
+    Private Answers As New List(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
+    Private Answered As New HashSet(Of Form)
+    Private AnswerError As Exception
+
+    ''' <summary>Runs the action on an STA thread and rethrows what it, or a dialog's answer, threw.</summary>
     Friend Sub RunUI(ByVal action As Action)
         Dim err As Exception = Nothing
+        Answers.Clear()
+        Answered.Clear()
+        AnswerError = Nothing
         Dim t As New Threading.Thread(Sub()
+                                          Dim tmr As New Timer With {.Interval = 100}
+                                          AddHandler tmr.Tick, AddressOf AnswerNext
+                                          tmr.Start()
                                           Try
                                               action()
                                           Catch ex As Exception
                                               err = ex
                                           End Try
+                                          tmr.Dispose()
                                       End Sub)
         t.SetApartmentState(Threading.ApartmentState.STA)
         t.IsBackground = True
         t.Start()
-        If Not t.Join(120000) Then Throw New TimeoutException("a dialog was left open")
+        If Not t.Join(60000) Then Throw New TimeoutException("a dialog was left open")
+        If AnswerError IsNot Nothing Then err = AnswerError
         If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub
 
-    ''' <summary>Once a visible form that fits is open, runs answer on it (one time).</summary>
+    ''' <summary>Once a visible form that fits is open, runs answer on it (one time); earlier answers go first.</summary>
     Friend Sub Answer(Of T As Form)(ByVal answer As Action(Of T), Optional ByVal fits As Func(Of Form, Boolean) = Nothing)
-        Dim tmr As New Timer With {.Interval = 100}
-        AddHandler tmr.Tick, Sub()
-                                 Dim frm As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(
-                                     Function(f) TypeOf f Is T AndAlso f.Visible AndAlso (fits Is Nothing OrElse fits(f)))
-                                 If frm Is Nothing Then Return
-                                 tmr.Stop()
-                                 answer(CType(frm, T))
-                             End Sub
-        tmr.Start()
+        Answers.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(
+            Function(f) TypeOf f Is T AndAlso (fits Is Nothing OrElse fits(f)), Sub(f) answer(CType(f, T))))
     End Sub
 
-    ''' <summary>Closes the next message box.</summary>
-    Friend Sub AnswerMessageBox()
-        Answer(Of Form)(Sub(f) f.Close(), Function(f) f.GetType.Name = "MessageBoxForm")
+    Private Sub AnswerNext(ByVal sender As Object, ByVal e As EventArgs)
+        Dim frm As Form = Nothing
+        Dim intAnswer As Integer = Answers.FindIndex(Function(a)
+                                                         frm = Application.OpenForms.Cast(Of Form).LastOrDefault(
+                                                             Function(f) f.Visible AndAlso Not Answered.Contains(f) AndAlso a.Key(f))
+                                                         Return frm IsNot Nothing
+                                                     End Function)
+        If intAnswer = -1 Then Return
+        Dim act As Action(Of Form) = Answers(intAnswer).Value
+        Answers.RemoveAt(intAnswer)
+        Answered.Add(frm)
+        ' Mono does not tick a timer again while its Tick runs, so a dialog that this answer opens
+        ' is answered by a timer of its own.
+        Using tmr As New Timer With {.Interval = 100}
+            AddHandler tmr.Tick, AddressOf AnswerNext
+            tmr.Start()
+            Try
+                act(frm)
+            Catch ex As Exception
+                If AnswerError Is Nothing Then AnswerError = ex
+                frm.Close()
+            End Try
+        End Using
     End Sub
+
+    ''' <summary>Clicks the button of the next message box that has it.</summary>
+    Friend Sub AnswerMessageBox(Optional ByVal strButton As String = "OK")
+        Answer(Of Form)(Sub(f) MessageBoxButton(f, strButton).PerformClick(),
+                        Function(f) f.GetType.Name = "MessageBoxForm" AndAlso MessageBoxButton(f, strButton) IsNot Nothing)
+    End Sub
+
+    Private Function MessageBoxButton(ByVal f As Form, ByVal strButton As String) As Button
+        Return f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = strButton)
+    End Function
 
     ''' <summary>Answers the next Save or Open file dialog with the given file.</summary>
     Friend Sub AnswerFileDialog(ByVal strFile As String)
@@ -67,6 +103,7 @@ Friend Module Harness
         My.Settings.DrillEtchProfileFileName = "Default"
         My.Settings.AdjustDiameters = "No"
         My.Settings.ShowClosestDiameterWarning = True
+        My.Settings.SeparationCharacters = New Specialized.StringCollection From {"|", ","}
         Directory.CreateDirectory(My.Settings.FeedAndSpeedProfilesDirectory)
         Directory.CreateDirectory(My.Settings.DrillEtchProfilesDirectory)
         Directory.CreateDirectory(My.Settings.DrillReportDirectory)
