@@ -156,6 +156,11 @@ Friend Class FakeHost
     Friend Calls As New List(Of String)
     Friend Replies As New Dictionary(Of Integer, String)
 
+    ''' <summary>The calls other than op 0.</summary>
+    Friend Function Sent() As String()
+        Return Calls.Where(Function(c) Not c.StartsWith("0:")).ToArray
+    End Function
+
     Friend Function Request(ByVal intOp As Integer, ByVal strArg As String) As String
         Calls.Add(intOp & ":" & strArg)
         If intOp = 0 Then Return Table

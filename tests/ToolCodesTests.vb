@@ -59,28 +59,38 @@ Public Class ToolCodesMendTests
                       AnswerFileDialog(strChosen)
                       frm.btnCreateDrillReportFile_Overwrite.PerformClick()
                   End Using
-                  Assert.Equal({"9:", "7:" & strProposed, "9:", "8:" & strChosen}, host.Calls.Where(Function(c) c(0) <> "0"c).ToArray)
+                  Assert.Equal({"9:", "7:" & strProposed, "9:", "8:" & strChosen}, host.Sent)
                   Assert.Equal(Path.GetDirectoryName(strChosen), My.Settings.DrillReportDirectory)
               End Sub)
     End Sub
+
+    ''' <summary>
+    ''' Selects T1 and transcodes it: TranscodeTool is answered with strNew (or its own proposal when
+    ''' Nothing) and DuplicateToolCode, when it opens, by answerDuplicate. Returns TranscodeTool's
+    ''' title and proposal.
+    ''' </summary>
+    Private Function TranscodeFirstTool(ByVal host As FakeHost, ByVal strNew As String, Optional ByVal answerDuplicate As Action(Of DuplicateToolCode) = Nothing) As String()
+        Dim astrSeen() As String = Nothing
+        Using frm As ToolCodes = Open(host)
+            SelectRows(frm, 0)
+            Answer(Of TranscodeTool)(Sub(f)
+                                         astrSeen = {f.Text, f.txtNewToolNumber.Text}
+                                         If strNew IsNot Nothing Then f.txtNewToolNumber.Text = strNew
+                                         f.btnOK.PerformClick()
+                                     End Sub)
+            If answerDuplicate IsNot Nothing Then Answer(answerDuplicate)
+            frm.btnTranscodeSelected.PerformClick()
+        End Using
+        Return astrSeen
+    End Function
 
     <Fact>
     Public Sub TranscodeSelected_ToUnusedNumberNamesTheToolAndSendsOp6()
         RunUI(Sub()
                   FreshFolders()
                   Dim host As New FakeHost
-                  Dim strTitle As String = ""
-                  Using frm As ToolCodes = Open(host)
-                      SelectRows(frm, 0)
-                      Answer(Of TranscodeTool)(Sub(f)
-                                                   strTitle = f.Text
-                                                   Assert.Equal("2", f.txtNewToolNumber.Text)
-                                                   f.btnOK.PerformClick()
-                                               End Sub)
-                      frm.btnTranscodeSelected.PerformClick()
-                  End Using
-                  Assert.Equal("Transcode T1 to T...", strTitle)
-                  Assert.Equal({"6:2|1"}, host.Calls.Where(Function(c) c(0) <> "0"c).ToArray)
+                  Assert.Equal({"Transcode T1 to T...", "2"}, TranscodeFirstTool(host, Nothing))
+                  Assert.Equal({"6:2|1"}, host.Sent)
               End Sub)
     End Sub
 
@@ -93,31 +103,19 @@ Public Class ToolCodesMendTests
                   FreshFolders()
                   Dim host As New FakeHost
                   Dim strCaption As String = ""
-                  Using frm As ToolCodes = Open(host)
-                      SelectRows(frm, 0)
-                      Answer(Of TranscodeTool)(Sub(f)
-                                                   f.txtNewToolNumber.Text = "3"
-                                                   f.btnOK.PerformClick()
-                                               End Sub)
-                      Answer(Of DuplicateToolCode)(Sub(f)
-                                                       Dim opt As RadioButton = CType(f.grpOptions.Controls(strOption), RadioButton)
-                                                       opt.Checked = True
-                                                       strCaption = opt.Text
-                                                       f.btnOK.PerformClick()
-                                                   End Sub)
-                      frm.btnTranscodeSelected.PerformClick()
-                  End Using
-                  Dim astrSent() As String = host.Calls.Where(Function(c) c(0) <> "0"c).ToArray
+                  TranscodeFirstTool(host, "3", Sub(f)
+                                                    Dim opt As RadioButton = CType(f.grpOptions.Controls(strOption), RadioButton)
+                                                    opt.Checked = True
+                                                    strCaption = opt.Text
+                                                    f.btnOK.PerformClick()
+                                                End Sub)
                   Assert.StartsWith("Transcode T1 to ", strCaption)
-                  Assert.Equal(strOp6, astrSent.Last)
+                  Assert.Equal(strOp6, host.Sent.Last)
                   If strSentType = "Plated" Then
-                      Dim xml As New Xml.XmlDocument
-                      xml.LoadXml(astrSent(0).Substring(2))
-                      Dim xnT3 As Xml.XmlNode = xml.SelectSingleNode("//NewRow[ToolNumber='3']")
-                      Assert.Equal({"Plated", "0.0315"}, {xnT3("Type").InnerText, xnT3("Diameter").InnerText})
+                      Assert.Equal({"Plated", "0.0315"}, {Field(LastTable(host), 3, "Type"), Field(LastTable(host), 3, "Diameter")})
                       Assert.Contains("Type set to ""Plated""", strCaption)
                   Else
-                      Assert.Single(astrSent)
+                      Assert.Single(host.Sent)
                   End If
               End Sub)
     End Sub
@@ -127,16 +125,8 @@ Public Class ToolCodesMendTests
         RunUI(Sub()
                   FreshFolders()
                   Dim host As New FakeHost
-                  Using frm As ToolCodes = Open(host)
-                      SelectRows(frm, 0)
-                      Answer(Of TranscodeTool)(Sub(f)
-                                                   f.txtNewToolNumber.Text = "3"
-                                                   f.btnOK.PerformClick()
-                                               End Sub)
-                      Answer(Of DuplicateToolCode)(Sub(f) f.btnCancel.PerformClick())
-                      frm.btnTranscodeSelected.PerformClick()
-                  End Using
-                  Assert.Empty(host.Calls.Where(Function(c) c(0) <> "0"c))
+                  TranscodeFirstTool(host, "3", Sub(f) f.btnCancel.PerformClick())
+                  Assert.Empty(host.Sent)
               End Sub)
     End Sub
 
