@@ -38,7 +38,14 @@ Friend Module Harness
         t.SetApartmentState(Threading.ApartmentState.STA)
         t.IsBackground = True
         t.Start()
-        If Not t.Join(60000) Then Throw New TimeoutException("a dialog was left open")
+        If Not t.Join(30000) Then
+            ' Closes what was left open, so the tests after this one start clean.
+            For Each frm As Form In Application.OpenForms.Cast(Of Form).Reverse.ToArray
+                frm.BeginInvoke(New Action(AddressOf frm.Close))
+                t.Join(1000)
+            Next
+            Throw New TimeoutException("a dialog was left open")
+        End If
         If AnswerError IsNot Nothing Then err = AnswerError
         If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub
