@@ -193,9 +193,13 @@ Public Class ToolCodes
                 End With
 
             ' The grid is drawn from the originals, the working list is refilled from them in the
-            ' same order, and the result is sent to the host with op 1.
+            ' same order, and the result is sent to the host with op 1. The originals are in the
+            ' host's unit, so the units combo goes back to it without converting.
             Case "btnRestoreOriginalToolSettings"
 
+                blnDontRespondToChanges = True
+                If ctsiOriginalToolSetupInfo.Count <> 0 Then cboUnits.SelectedItem = ctsiOriginalToolSetupInfo(0).Units
+                blnDontRespondToChanges = False
                 PopulateDataGrid(ctsiOriginalToolSetupInfo)
 
                 If ctsiToolSetupInfo.Count <> 0 Then
@@ -712,12 +716,6 @@ Public Class ToolCodes
 
             Case "cboUnits"
 
-                ' The unit in effect before the user picks a new one is captured when the list
-                ' opens, because SelectedIndexChanged only sees the new value.
-                If cbo.SelectedIndex <> -1 Then
-                    strCAMUnits_Old = cbo.SelectedItem.ToString
-                End If
-
                 Exit Sub
 
             Case "cboDrillEtchProfile"
@@ -737,8 +735,10 @@ Public Class ToolCodes
 
             Case "cboUnits"
 
+                ' The unit now in effect is the old unit of the next change, by mouse or keyboard.
                 If blnDontRespondToChanges Then
 
+                    strCAMUnits_Old = cbo.SelectedItem.ToString
                     Exit Sub
 
                 Else
@@ -747,14 +747,16 @@ Public Class ToolCodes
 
                     If ctsiToolSetupInfo.Count <> 0 Then
 
-                        ' Converts the whole table from the unit captured in DropDown to the newly
-                        ' chosen one.
+                        ' Converts the whole table from the unit in effect before this change to
+                        ' the newly chosen one.
                         ctsiToolSetupInfo = C.ConvertToolInfo(ctsiToolSetupInfo, strCAMUnits_Old, strCAMUnits_New)
                         PopulateDataGrid(ctsiToolSetupInfo)
                         SetRowColors()
                         DetermineButtonEnableStatus()
 
                     End If
+
+                    strCAMUnits_Old = strCAMUnits_New
 
                 End If
 
@@ -1451,6 +1453,8 @@ Public Class ToolCodes
 
         For Each ti As ToolInfo In ctsiToolSetupInfo
 
+            ' The metric scaling below is for the text sent only, so it works on a copy.
+            ti = ti.Copy
             Dim eToolTableRow As XmlElement = xmlTI.CreateElement("NewRow")
             eToolTableRows.AppendChild(eToolTableRow)
 
@@ -2414,7 +2418,7 @@ Public Class ToolCodes
 
             If ti.Units <> tiNew.Units Then
 
-                ti = C.ConvertSingleToolUnits(tiNew, ti)
+                ti = C.ConvertSingleToolUnits(tiNew.Copy, ti)
 
             End If
 
@@ -2438,7 +2442,7 @@ Public Class ToolCodes
         Next ti
 
 
-        If tiLargestIn.Diameter - TI_Old.Diameter - (tiSmallestIn.Diameter - TI_Old.Diameter) = 0 Then
+        If tiLargestIn.Diameter - TI_Old.Diameter = TI_Old.Diameter - tiSmallestIn.Diameter Then
 
             If optChooseLarger.Checked Then
 

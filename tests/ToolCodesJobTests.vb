@@ -42,6 +42,9 @@ Public Class ToolCodesJobTests
                       frm.cboUnits.SelectedItem = "mm"
                       Assert.Equal({"0.80", "0.30"}, {Cell(frm, 0, 3), Cell(frm, 1, 3)})
                       Assert.Equal("Diameter" & vbCrLf & "(mm)", frm.dcDiameter.HeaderText)
+                      ' A change with the arrow keys raises no DropDown and converts from the unit in effect.
+                      frm.cboUnits.SelectedItem = "mils"
+                      Assert.Equal("31.5", Cell(frm, 0, 3))
                   End Using
               End Sub)
     End Sub

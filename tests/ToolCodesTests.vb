@@ -130,4 +130,61 @@ Public Class ToolCodesMendTests
               End Sub)
     End Sub
 
+    ''' <summary>One used tool in mm, 1.02 mm, with feed 30, retract 200 and table feed 12 in mm/s.</summary>
+    Private Const MetricTool As String = "mm" & vbCrLf & "1" & vbTab & "Plated" & vbTab & "1.02" & vbTab & "100" & vbTab & "0" & vbTab & "30" & vbTab & "60" & vbTab & "200" & vbTab & "0.005" & vbTab & "1000" & vbTab & "12" & vbCrLf & "1"
+
+    <Fact>
+    Public Sub MetricTable_FeedsKeepTheirValuesOverSeveralSends()
+        RunUI(Sub()
+                  FreshFolders()
+                  Dim host As New FakeHost With {.Table = MetricTool}
+                  Using frm As ToolCodes = Open(host)
+                      AnswerMessageBox()
+                      frm.btnSwellDrills_Plus.PerformClick()
+                      frm.btnOK.PerformClick()
+                  End Using
+                  Assert.Equal({30.0, 200.0, 12.0}, {"Feed", "Retract", "TableFeed"}.Select(Function(f) Math.Round(CDbl(Field(LastTable(host), 1, f)), 6)).ToArray)
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FindClosest_MetricTableTakesTheNearestProfileSize()
+        RunUI(Sub()
+                  FreshFolders()
+                  Using frm As ToolCodes = Open(New FakeHost With {.Table = MetricTool})
+                      frm.btnFindClosest.PerformClick()
+                      Assert.Equal("1.02", Cell(frm, 0, 6))
+                  End Using
+              End Sub)
+    End Sub
+
+    <Theory>
+    <InlineData("optChooseSmaller", "0.0295")>
+    <InlineData("optChooseLarger", "0.0315")>
+    Public Sub FindClosest_ToolBetweenTwoSizesTakesTheChosenOne(ByVal strOption As String, ByVal strClosest As String)
+        RunUI(Sub()
+                  FreshFolders()
+                  Using frm As ToolCodes = Open(New FakeHost With {.Table = ThreeTools.Replace("0.0315", "0.0305")})
+                      CType(frm.grpIfClosestDiameterIsEquidistant.Controls(strOption), RadioButton).Checked = True
+                      frm.btnFindClosest.PerformClick()
+                      Assert.Equal(strClosest, Cell(frm, 0, 6))
+                  End Using
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RestoreOriginal_AfterUnitsChangeSendsTheHostsUnitAndValues()
+        RunUI(Sub()
+                  FreshFolders()
+                  Dim host As New FakeHost
+                  Using frm As ToolCodes = Open(host)
+                      frm.cboUnits.SelectedItem = "mm"
+                      frm.btnRestoreOriginalToolSettings.PerformClick()
+                      Assert.Equal({"in", "0.0315"}, {LastTable(host).SelectSingleNode("//Units").InnerText, Field(LastTable(host), 1, "Diameter")})
+                      frm.cboUnits.SelectedItem = "mils"
+                      Assert.Equal("31.5", Cell(frm, 0, 3))
+                  End Using
+              End Sub)
+    End Sub
+
 End Class
