@@ -373,8 +373,8 @@ Public Class Common
         For intToolLine As Integer = 0 To ctsiToolInfo.Count - 1
             With ctsiToolInfo(intToolLine)
                 dblDrillOrRoutDiameter = .Diameter
-                ' Only these six values are carried through the sort. TableFeed, Units, Type,
-                ' ToolNumber and the counters are not copied into the rebuilt entries.
+                ' Only these seven values are carried through the sort. Units, Type, ToolNumber
+                ' and the counters are not copied into the rebuilt entries.
                 strCurrentSortedValue = dblDrillOrRoutDiameter.ToString + "|"
                 dblCurrentFeed = .Feed
                 strCurrentSortedValue = strCurrentSortedValue + dblCurrentFeed.ToString + "|"
@@ -386,6 +386,7 @@ Public Class Common
                 strCurrentSortedValue = strCurrentSortedValue + dblZOffset.ToString + "|"
                 intMaxHits = .MaxHits
                 strCurrentSortedValue = strCurrentSortedValue + intMaxHits.ToString
+                strCurrentSortedValue = strCurrentSortedValue + "|" + .TableFeed.ToString
                 strSortedFSpSettings(intToolLine) = strCurrentSortedValue
             End With
         Next intToolLine
@@ -406,6 +407,7 @@ Public Class Common
                 tsi.Retract = c2dbl(strToolInfoComponents(3).Trim, ci_CurrentCulture)
                 tsi.ZOffset = c2dbl(strToolInfoComponents(4).Trim, ci_CurrentCulture)
                 tsi.MaxHits = CInt(strToolInfoComponents(5).Trim)
+                tsi.TableFeed = c2dbl(strToolInfoComponents(6).Trim, ci_CurrentCulture)
                 ctsiToolInfo.Add(tsi)
             Catch ex As Exception
                 MessageBox.Show(ex.Message)

@@ -249,6 +249,8 @@ Public Class EditDrillEtchProfiles
                             ' name.dep even if the file chosen here has another extension.
                             My.Settings.DrillEtchProfileFileName = Path.GetFileNameWithoutExtension(sfdSaveFileDialog.FileName)
                             My.Settings.Save()
+                            ' The list holds and selects the new profile, so ToolCodes reselects it.
+                            PopulateDrillEtchProfileNames()
                             MessageBox.Show(sfdSaveFileDialog.FileName & " saved successfully.", _
                                 "File Saved", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Else
@@ -286,9 +288,8 @@ Public Class EditDrillEtchProfiles
 
         Select Case strComboBoxName
             Case "cboUnits"
-                ' The units before the change are captured here, because SelectedIndexChanged only
-                ' sees the new selection. strOldUnits changes only on DropDown, so a selection
-                ' made without opening the list converts from whatever was captured last.
+                ' The unit in effect before a change. The units and profile handlers set it too, so
+                ' a change made with the keyboard, which raises no DropDown, converts from it.
                 strOldUnits = cboSender.SelectedItem.ToString
 
             Case Else
@@ -312,8 +313,9 @@ Public Class EditDrillEtchProfiles
                 ' DrillEtchFactors is no longer the one this form edits or returns.
                 cDrillEtchFactors = C.GetDrillEtchFactorsFromFile(strFilePath)
                 If cDrillEtchFactors.Count Then
-                    ' Setting SelectedItem raises the cboUnits SelectedIndexChanged handler when
-                    ' the units differ, and that handler runs ConvertUnits from strOldUnits.
+                    ' The values just read are in the file's unit, so that unit is the old unit
+                    ' and the cboUnits handler that setting SelectedItem may raise converts nothing.
+                    strOldUnits = cDrillEtchFactors.Item(0).Units
                     cboUnits.SelectedItem = cDrillEtchFactors.Item(0).Units
                 End If
                 Dim defNonPlated As DrillEtchFactor
@@ -335,6 +337,8 @@ Public Class EditDrillEtchProfiles
                 End Select
 
                 CreateDrillRangeLabelsFromCollection(cDrillEtchFactors)
+                ' The profile picked is the one Save writes.
+                My.Settings.DrillEtchProfileFileName = cboSender.SelectedItem.ToString
                 My.Settings.Save()
 
             Case "cboUnits" '  passed
@@ -342,6 +346,7 @@ Public Class EditDrillEtchProfiles
                 ' re-read from item 0 afterwards. An old unit that matches no case, such as the
                 ' initial empty string, leaves all values as they are.
                 ConvertUnits(strOldUnits, cboSender.SelectedItem.ToString)
+                strOldUnits = cboSender.SelectedItem.ToString
                 Dim defNonPlated As DrillEtchFactor
                 defNonPlated = cDrillEtchFactors.Item(0)
                 Select Case defNonPlated.Units
@@ -710,7 +715,8 @@ Public Class EditDrillEtchProfiles
         Dim dblColMaxDrillDiameter As Double = 0
         Dim dblMinDrillDiameter As Double = DEF_New.MinimumDiameter
         Dim dblMaxDrillDiameter As Double = DEF_New.MaximumDiameter
-        For intIndex As Integer = 0 To cdrDrillEtchFactors.Count - 1
+        ' Index 0 is the hidden non-plated entry, so the ranges start at 1.
+        For intIndex As Integer = 1 To cdrDrillEtchFactors.Count - 1
             defTemp = cdrDrillEtchFactors.Item(intIndex)
             dblColMinDrillDiameter = defTemp.MinimumDiameter
             dblColMaxDrillDiameter = defTemp.MaximumDiameter

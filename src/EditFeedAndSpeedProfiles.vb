@@ -139,6 +139,7 @@ Public Class EditFeedAndSpeedProfiles
                     Tool.Speed = CInt(txtSpeed.Text)
                     Tool.Retract = C.c2dbl(txtRetract.Text, ciCurrentCulture)
                     Tool.ZOffset = C.c2dbl(txtZOffset.Text, ciCurrentCulture)
+                    Tool.TableFeed = C.c2dbl(txtTableFeed.Text, ciCurrentCulture)
                     Tool.MaxHits = CInt(txtMaxHits.Text)
                 Catch ex As Exception
                     MessageBox.Show(ex.Message)
@@ -246,7 +247,6 @@ Public Class EditFeedAndSpeedProfiles
                     My.Settings.Save()
                     SaveFeedAndSpeedProfile(strFileNameToSave)
                 End If
-            ' Unlike Add New, this also reads Table Feed.
             Case "btnUpdateSelected"
                 Dim Tool As New ToolInfo
                 Tool.Diameter = C.c2dbl(txtDiameter.Text, ciCurrentCulture)
@@ -362,9 +362,9 @@ Public Class EditFeedAndSpeedProfiles
             Case "btnHelp"
                 C.strHelpTopic = "Editing_Feed_and_Speed_Profile.htm"
                 DisplayHelp()
-            ' If the chosen name matches an existing profile, the combobox selection and the
-            ' settings name are switched to it before loading. The later Save then writes the
-            ' loaded data over that profile.
+            ' The chosen file's name, after a Yes when a profile of that name exists, becomes the
+            ' combobox selection and the settings name before loading, so the closing Save writes
+            ' the import under its own name.
             Case "btnBrowse"
                 ' Get a list of all the files to copy and get their path
                 Dim ofdOpenFile As New OpenFileDialog
@@ -393,33 +393,33 @@ Public Class EditFeedAndSpeedProfiles
                         Case Windows.Forms.DialogResult.No
                             Exit Sub
                     End Select
-
-                    ' If the file list does not already contain the new .FSP 
-                    ' file name add it. Otherwise there will be two entries
-                    ' with the same name in the list uless the new name us
-                    ' selected from the list
-                    If cboSelectExistingProfile.Items.Contains(strFileName) = False Then
-                        cboSelectExistingProfile.Items.Add(strFileName)
-                    End If
-
-                    ' Set a flag to false so any code in the combobox 'selected index
-                    ' changed event will be bypassed
-                    blnDontRespondToEvents = True
-
-                    ' Select the correct item in the combobox and save it to give 
-                    ' a visual indication to the user that we are workig with a new
-                    ' file.
-                    cboSelectExistingProfile.SelectedItem = strFileName
-
-                    blnDontRespondToEvents = False
-
-                    ' Save the selected item to round tripping, ie the next time
-                    ' the user opens the routeris plus the .FSP selected in the
-                    ' combobox will be the same.
-                    My.Settings.FeedAndSpeedProfileFileName = strFileName
-                    My.Settings.Save()
-                    strFileName = My.Settings.FeedAndSpeedProfilesDirectory & "\" & strFileName & ".fsp"
                 End If
+
+                ' If the file list does not already contain the new .FSP 
+                ' file name add it. Otherwise there will be two entries
+                ' with the same name in the list uless the new name us
+                ' selected from the list
+                If cboSelectExistingProfile.Items.Contains(strFileName) = False Then
+                    cboSelectExistingProfile.Items.Add(strFileName)
+                End If
+
+                ' Set a flag to false so any code in the combobox 'selected index
+                ' changed event will be bypassed
+                blnDontRespondToEvents = True
+
+                ' Select the correct item in the combobox and save it to give 
+                ' a visual indication to the user that we are workig with a new
+                ' file.
+                cboSelectExistingProfile.SelectedItem = strFileName
+
+                blnDontRespondToEvents = False
+
+                ' Save the selected item to round tripping, ie the next time
+                ' the user opens the routeris plus the .FSP selected in the
+                ' combobox will be the same.
+                My.Settings.FeedAndSpeedProfileFileName = strFileName
+                My.Settings.Save()
+                strFileName = My.Settings.FeedAndSpeedProfilesDirectory & "\" & strFileName & ".fsp"
 
                 ' Attempt to load the .fsp file
                 Dim strResults As String = LoadFeedAndSpeedFile(ofdOpenFile.FileName)
@@ -755,6 +755,9 @@ Public Class EditFeedAndSpeedProfiles
         ' Populate the combo box list with .FSP file names
         LoadProfileNames()
 
+        ' The profile ToolCodes has selected is picked, which loads its rows.
+        If cboSelectExistingProfile.Items.Contains(m_SelectedProfile) Then cboSelectExistingProfile.SelectedItem = m_SelectedProfile
+
         ' Sets enable status on buttons
         DetermineButtonEnableStatus()
     End Sub
@@ -891,6 +894,9 @@ Public Class EditFeedAndSpeedProfiles
 
             ' See if it there is a "=" sign and split it if there is.
             strTester = strTester.Split("="c)(1).Trim
+            ' A loaded profile keeps its own units when it is saved.
+            strUnits_Diameter = strTester
+            strUnits_Feed = strUnitsHeader(8).Split("="c)(1).Trim
 
             ' Build the collection using all available information.
             ctsiToolInfo = C.BuildToolInfoCollection(1, charSeparationCharacter, cstrFileContents, strTester, strCurrentCultureName)

@@ -25,15 +25,17 @@ Public Class FeedAndSpeedEditorTests
     Public Sub SelectedProfileIsLoadedAndItsRowsAddedUpdatedAndDeleted()
         RunUI(Sub()
                   FreshFolders()
-                  Dim astrLoaded() As String = Nothing, astrAdded() As String = Nothing, strFeed As String = "", astrDeleted() As String = Nothing
+                  Dim astrLoaded() As String = Nothing, astrAdded() As String = Nothing, strFeed As String = "", astrDeleted() As String = Nothing, strTableFeed As String = ""
                   Dim intAfterDeleteAll As Integer = -1
                   InEditor(Sub(f)
                                f.cboSelectExistingProfile.SelectedItem = "FR4_HITG"
                                astrLoaded = Diameters(f)
                                ClickRow(f, "0.0315")
                                f.txtDiameter.Text = "0.033"
+                               f.txtTableFeed.Text = "7"
                                f.btnAddNew.PerformClick()
                                astrAdded = Diameters(f)
+                               strTableFeed = f.pnlToolRows.Controls("lblTableFeed_" & Array.IndexOf(astrAdded, "0.033")).Text
                                ClickRow(f, "0.033")
                                f.txtFeed.Text = "55"
                                f.btnUpdateSelected.PerformClick()
@@ -48,7 +50,7 @@ Public Class FeedAndSpeedEditorTests
                   Assert.Equal(12, astrLoaded.Length)
                   Assert.Equal({"0.0135", "0.02"}, astrLoaded.Take(2).ToArray)
                   Assert.Equal(astrLoaded.Take(5).Concat({"0.033"}).Concat(astrLoaded.Skip(5)).ToArray, astrAdded)
-                  Assert.Equal("55", strFeed)
+                  Assert.Equal({"55", "7"}, {strFeed, strTableFeed})
                   Assert.Equal(astrLoaded, astrDeleted)
                   Assert.Equal(0, intAfterDeleteAll)
               End Sub)
@@ -60,7 +62,6 @@ Public Class FeedAndSpeedEditorTests
                   Dim strDir As String = FreshFolders()
                   Dim strNew As String = Path.Combine(My.Settings.FeedAndSpeedProfilesDirectory, "Mine.fsp")
                   InEditor(Sub(f)
-                               f.cboSelectExistingProfile.SelectedItem = "FR4_10"
                                ClickRow(f, "0.0135")
                                f.txtFeed.Text = "42"
                                f.btnUpdateSelected.PerformClick()
@@ -88,15 +89,21 @@ Public Class FeedAndSpeedEditorTests
         RunUI(Sub()
                   Dim strDir As String = FreshFolders()
                   Dim strImport As String = Path.Combine(strDir, "Imported.fsp")
-                  File.WriteAllLines(strImport, {"DIAMETER|FEED|SPEED|RETRACT|ZOFFSET|TABLEFEED|MAXHITS|UNITS_DIAMETER=in|UNITS_FEED=( in / min )", "0.02|80|90|400|0.004|0|700", "0.05|60|70|400|0.004|0|900"})
+                  Dim strHeader As String = "DIAMETER|FEED|SPEED|RETRACT|ZOFFSET|TABLEFEED|MAXHITS|UNITS_DIAMETER=mm|UNITS_FEED=( m / min )"
+                  File.WriteAllLines(strImport, {strHeader, "0.02|80|90|400|0.004|0|700", "0.05|60|70|400|0.004|0|900"})
+                  Dim strSelected As String = ""
                   Dim astrShown() As String = Nothing
                   InEditor(Sub(f)
+                               strSelected = File.ReadAllText(Path.Combine(My.Settings.FeedAndSpeedProfilesDirectory, "FR4_10.fsp"))
                                AnswerFileDialog(strImport)
                                AnswerMessageBox()
                                f.btnBrowse.PerformClick()
                                astrShown = Diameters(f)
                            End Sub)
                   Assert.Equal({"0.02", "0.05"}, astrShown)
+                  Assert.Equal("Imported", My.Settings.FeedAndSpeedProfileFileName)
+                  Assert.StartsWith(strHeader, File.ReadAllLines(Path.Combine(My.Settings.FeedAndSpeedProfilesDirectory, "Imported.fsp"))(0))
+                  Assert.Equal(strSelected, File.ReadAllText(Path.Combine(My.Settings.FeedAndSpeedProfilesDirectory, "FR4_10.fsp")))
               End Sub)
     End Sub
 
@@ -193,18 +200,25 @@ Public Class DrillEtchEditorTests
     Public Sub SelectedProfileLoadsAndConvertsUnits()
         RunUI(Sub()
                   FreshFolders()
-                  Dim astrIn() As String = Nothing, astrMils() As String = Nothing, strNonPlated As String = ""
+                  Dim astrIn() As String = Nothing, astrMils() As String = Nothing, strNonPlated As String = "", astrFine() As String = Nothing, astrBack() As String = Nothing
+                  File.WriteAllText(Path.Combine(My.Settings.DrillEtchProfilesDirectory, "Fine.dep"), "0.0|0.0|0.02|mm" & vbCrLf & "0.1|0.5|0.03|mm" & vbCrLf)
                   InEditor(Sub(f)
                                f.cboDrillEtchProfile.SelectedItem = "Default"
                                astrIn = Rows(f)
-                               Raise(f.cboUnits, "OnDropDown", EventArgs.Empty)
+                               ' As with the arrow keys: no DropDown.
                                f.cboUnits.SelectedItem = "mils"
                                astrMils = Rows(f)
                                strNonPlated = f.txtNonPlatedEtchFactor.Text
+                               f.cboUnits.SelectedItem = "in"
+                               astrBack = Rows(f)
+                               f.cboDrillEtchProfile.SelectedItem = "Fine"
+                               astrFine = Rows(f)
                            End Sub)
                   Assert.Equal({"0.0010-0.0295=0.0020", "0.0296-0.0625=0.0030", "0.0626-0.2500=0.0040"}, astrIn)
                   Assert.Equal({"1.0-29.5=2.0", "29.6-62.5=3.0", "62.6-250.0=4.0"}, astrMils)
                   Assert.Equal("2.0", strNonPlated)
+                  Assert.Equal(astrIn, astrBack)
+                  Assert.Equal({"0.10-0.50=0.03"}, astrFine)
               End Sub)
     End Sub
 
@@ -213,7 +227,7 @@ Public Class DrillEtchEditorTests
         RunUI(Sub()
                   FreshFolders()
                   Dim astrAdded() As String = Nothing, astrOverlap() As String = Nothing, astrApplied() As String = Nothing
-                  Dim astrUpdated() As String = Nothing, astrDeleted() As String = Nothing, astrDeletedAll() As String = Nothing
+                  Dim astrUpdated() As String = Nothing, astrDeleted() As String = Nothing, astrDeletedAll() As String = Nothing, astrFromZero() As String = Nothing
                   InEditor(Sub(f)
                                f.cboDrillEtchProfile.SelectedItem = "Default"
                                AddRange(f, "0.26", "0.3", "0.005")
@@ -235,6 +249,8 @@ Public Class DrillEtchEditorTests
                                astrDeleted = Rows(f)
                                f.btnDeleteAll.PerformClick()
                                astrDeletedAll = Rows(f)
+                               AddRange(f, "0", "0.01", "0.002")
+                               astrFromZero = Rows(f)
                            End Sub)
                   Assert.Equal("0.2600-0.3000=0.0050", astrAdded.Last)
                   Assert.Equal(4, astrAdded.Length)
@@ -243,6 +259,7 @@ Public Class DrillEtchEditorTests
                   Assert.Equal("0.0296-0.0625=0.0070", astrUpdated(1))
                   Assert.Equal({"0.0296-0.0625=0.0070", "0.0626-0.2500=0.0010", "0.2600-0.3000=0.0010"}, astrDeleted)
                   Assert.Empty(astrDeletedAll)
+                  Assert.Equal({"0.0000-0.0100=0.0020"}, astrFromZero)
               End Sub)
     End Sub
 
@@ -251,10 +268,14 @@ Public Class DrillEtchEditorTests
         RunUI(Sub()
                   FreshFolders()
                   Dim strDefault As String = Path.Combine(My.Settings.DrillEtchProfilesDirectory, "Default.dep")
+                  Dim strOther As String = Path.Combine(My.Settings.DrillEtchProfilesDirectory, "Other.dep")
                   Dim strNew As String = Path.Combine(My.Settings.DrillEtchProfilesDirectory, "Thin.dep")
-                  Dim strSelected As String = ""
+                  Dim strSelected As String = "", strDefaultText As String = ""
                   InEditor(Sub(f)
-                               f.cboDrillEtchProfile.SelectedItem = "Default"
+                               strDefaultText = File.ReadAllText(strDefault)
+                               File.WriteAllLines(strOther, {"0.0|0.0|0.002|in", "0.001|0.0295|0.002|in"})
+                               f.PopulateDrillEtchProfileNames()
+                               f.cboDrillEtchProfile.SelectedItem = "Other"
                                f.txtNonPlatedEtchFactor.Text = "0.005"
                                AnswerMessageBox()
                                f.btnSave.PerformClick()
@@ -266,11 +287,10 @@ Public Class DrillEtchEditorTests
                                AnswerFileDialog(strNew)
                                AnswerMessageBox()
                                f.btnSaveAs.PerformClick()
-                               f.cboDrillEtchProfile.Items.Add("Thin")
-                               f.cboDrillEtchProfile.SelectedItem = "Thin"
                            End Sub, Sub(frm) strSelected = CStr(frm.cboDrillEtchProfile.SelectedItem))
-                  Assert.Equal("0.0|0.0|0.005|in", File.ReadAllLines(strDefault)(0))
-                  Assert.Equal({"0.0|0.0|0.005|in", "0.001|0.0295|0.001|in", "0.0296|0.0625|0.001|in", "0.0626|0.25|0.001|in"}, File.ReadAllLines(strNew))
+                  Assert.Equal(strDefaultText, File.ReadAllText(strDefault))
+                  Assert.Equal("0.0|0.0|0.005|in", File.ReadAllLines(strOther)(0))
+                  Assert.Equal({"0.0|0.0|0.005|in", "0.001|0.0295|0.001|in"}, File.ReadAllLines(strNew))
                   Assert.Equal("Thin", My.Settings.DrillEtchProfileFileName)
                   Assert.Equal("Thin", strSelected)
               End Sub)
