@@ -277,6 +277,7 @@ Public Class ToolCodes
                 ' table either way.
                 If cintUsedRowIndecies.Count <> 0 Then
                     PopulateDataGrid(ctsiToolSetupInfo)
+                    SetRowColors()
                 End If
 
                 Dim strReturnVal As String = GetToolInfoFromForm()
@@ -700,6 +701,7 @@ Public Class ToolCodes
                 PopulateFormFromStringCollection()
                 PopulateDataGrid(ctsiToolSetupInfo)
                 SetRowColors()
+                DetermineButtonEnableStatus()
 
         End Select
 
@@ -2494,6 +2496,7 @@ Public Class ToolCodes
 
         PopulateFormFromStringCollection()
         PopulateDataGrid(ctsiToolSetupInfo)
+        SetRowColors()
         DetermineButtonEnableStatus()
         Me.Cursor = Cursors.Default
         Return "OK"

@@ -89,7 +89,11 @@ Module CamHost
             Case 7, 8
                 Dim strReport As String = String.Join(vbCrLf, Rows.Where(AddressOf CamHost.Used).Select(
                     Function(r) String.Join(vbTab, "T" & r(0), r(1), r(2) & " " & strUnits, r(3) & " drills", r(4) & " routs"))) & vbCrLf
-                If intOp = 7 Then File.AppendAllText(strArg, strReport) Else File.WriteAllText(strArg, strReport)
+                Try
+                    If intOp = 7 Then File.AppendAllText(strArg, strReport) Else File.WriteAllText(strArg, strReport)
+                Catch ex As Exception
+                    Return "Error"
+                End Try
                 Return "OK"
             Case 9
                 Return Path.ChangeExtension(strTableFile, ".rep")

@@ -79,6 +79,7 @@ Public Class ToolCodesJobTests
                       frm.btnSwellDrills_Plus.PerformClick()
                       ' T1 is swelled; T2 is unused and T3 is a rout, so both stay.
                       Assert.Equal({"0.0365", "0.0120", "0.0930"}, {Cell(frm, 0, 3), Cell(frm, 1, 3), Cell(frm, 2, 3)})
+                      Assert.Equal(Drawing.Color.LightYellow, frm.dgToolCodes.Rows(0).DefaultCellStyle.BackColor)
                       Assert.Equal("0.0365", Field(LastTable(host), 1, "Diameter"))
                       AnswerMessageBox()
                       frm.btnSwellDrills_Minus.PerformClick()
@@ -221,6 +222,7 @@ Public Class ToolCodesJobTests
                                                      f.btnOK.PerformClick()
                                                  End Sub)
                       frm.btnTranscodeBySize.PerformClick()
+                      Assert.Equal(Drawing.Color.LightYellow, frm.dgToolCodes.Rows(0).DefaultCellStyle.BackColor)
                   End Using
                   Assert.Equal({"4:", "0:"}, host.Calls.Take(2).ToArray)
               End Sub)
@@ -234,8 +236,11 @@ Public Class ToolCodesJobTests
                   Using frm As ToolCodes = Open(host)
                       host.Calls.Clear()
                       host.Table = ThreeTools.Replace("3" & vbTab & "Rout", "3" & vbTab & "Via")
+                      SelectRows(frm, 2)
                       frm.btnMergeTools.PerformClick()
                       Assert.Equal("Via", Cell(frm, 2, 2))
+                      ' The grid is redrawn with no row selected, so the selection buttons are off.
+                      Assert.False(frm.btnTranscodeSelected.Enabled OrElse frm.btnEditSelected.Enabled OrElse frm.btnClearSelected.Enabled)
                   End Using
                   Assert.Equal({"10:", "0:"}, host.Calls.Take(2).ToArray)
               End Sub)
