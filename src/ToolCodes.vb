@@ -103,7 +103,6 @@ Public Class ToolCodes
         AddHandler btnMergeTools.Click, AddressOf btnButton_Click
 
         'Combo Boxes
-        AddHandler cboUnits.DropDown, AddressOf cboComboBox_DropDown
         AddHandler cboUnits.SelectedIndexChanged, AddressOf cboComboBox_SelectedIndexChanged
         AddHandler cboFeedsAndSpeedsProfile.SelectedIndexChanged, AddressOf cboComboBox_SelectedIndexChanged
         AddHandler cboDrillEtchProfile.SelectedIndexChanged, AddressOf cboComboBox_SelectedIndexChanged
@@ -706,25 +705,6 @@ Public Class ToolCodes
         End Select
 
         Exit Sub
-
-    End Sub
-    Private Sub cboComboBox_DropDown(ByVal sender As Object, ByVal ea As EventArgs)
-
-        Dim cbo As ComboBox = DirectCast(sender, ComboBox)
-
-        Dim strComboBoxName As String = cbo.Name
-
-        Select Case strComboBoxName
-
-            Case "cboUnits"
-
-                Exit Sub
-
-            Case "cboDrillEtchProfile"
-
-                Exit Sub
-
-        End Select
 
     End Sub
     Private Sub cboComboBox_SelectedIndexChanged(ByVal sender As Object, ByVal ea As EventArgs)
