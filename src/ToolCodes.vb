@@ -217,6 +217,7 @@ Public Class ToolCodes
 
                 If strReturnToolInfo <> "Error" Then CAMRequest.Invoke(1, strReturnToolInfo)
                 SetRowColors()
+                DetermineButtonEnableStatus()
 
             Case "btnSwellDrills_Plus", "btnSwellDrills_Minus"
 
@@ -277,6 +278,7 @@ Public Class ToolCodes
                 If cintUsedRowIndecies.Count <> 0 Then
                     PopulateDataGrid(ctsiToolSetupInfo)
                     SetRowColors()
+                    DetermineButtonEnableStatus()
                 End If
 
                 Dim strReturnVal As String = GetToolInfoFromForm()
@@ -2424,7 +2426,7 @@ Public Class ToolCodes
         Next ti
 
 
-        If tiLargestIn.Diameter - TI_Old.Diameter = TI_Old.Diameter - tiSmallestIn.Diameter Then
+        If Math.Round(tiLargestIn.Diameter - TI_Old.Diameter, 9) = Math.Round(TI_Old.Diameter - tiSmallestIn.Diameter, 9) Then
 
             If optChooseLarger.Checked Then
 

@@ -252,11 +252,15 @@ Public Class ToolCodesJobTests
                   FreshFolders()
                   Dim host As New FakeHost
                   Using frm As ToolCodes = Open(host)
+                      SelectRows(frm, 0)
                       AnswerMessageBox()
                       frm.btnSwellDrills_Plus.PerformClick()
                       Assert.Equal("0.0345", Cell(frm, 0, 3))
+                      Assert.False(frm.btnTranscodeSelected.Enabled OrElse frm.btnEditSelected.Enabled OrElse frm.btnClearSelected.Enabled)
+                      SelectRows(frm, 0)
                       frm.btnRestoreOriginalToolSettings.PerformClick()
                       Assert.Equal("0.0315", Cell(frm, 0, 3))
+                      Assert.False(frm.btnTranscodeSelected.Enabled OrElse frm.btnEditSelected.Enabled OrElse frm.btnClearSelected.Enabled)
                   End Using
                   Assert.Equal("0.0315", Field(LastTable(host), 1, "Diameter"))
               End Sub)

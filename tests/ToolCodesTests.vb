@@ -159,12 +159,14 @@ Public Class ToolCodesMendTests
     End Sub
 
     <Theory>
-    <InlineData("optChooseSmaller", "0.0295")>
-    <InlineData("optChooseLarger", "0.0315")>
-    Public Sub FindClosest_ToolBetweenTwoSizesTakesTheChosenOne(ByVal strOption As String, ByVal strClosest As String)
+    <InlineData("optChooseSmaller", "in", "0.0305", "0.0295")>
+    <InlineData("optChooseLarger", "in", "0.0305", "0.0315")>
+    <InlineData("optChooseLarger", "cm", "0.0780", "0.237")>
+    Public Sub FindClosest_ToolBetweenTwoSizesTakesTheChosenOne(ByVal strOption As String, ByVal strUnits As String, ByVal strDiameter As String, ByVal strClosest As String)
         RunUI(Sub()
                   FreshFolders()
-                  Using frm As ToolCodes = Open(New FakeHost With {.Table = ThreeTools.Replace("0.0315", "0.0305")})
+                  Using frm As ToolCodes = Open(New FakeHost With {.Table = ThreeTools.Replace("0.0315", strDiameter)})
+                      frm.cboUnits.SelectedItem = strUnits
                       CType(frm.grpIfClosestDiameterIsEquidistant.Controls(strOption), RadioButton).Checked = True
                       frm.btnFindClosest.PerformClick()
                       Assert.Equal(strClosest, Cell(frm, 0, 6))
