@@ -109,14 +109,18 @@ Public Class EditDrillEtchProfiles
                 DEF_New.Swell = C.c2dbl(txtEtchFactor.Text, ciCurrentCulture)
                 DEF_New.Units = cboUnits.SelectedItem.ToString
 
-                ' When the collection is empty, the new range lands at index 0. That is the slot
-                ' the rest of the form treats as the non-plated entry and never shows as a row.
+                ' Index 0 is the non-plated entry that is never shown as a row, so an empty
+                ' collection gets one in the same units before the new range.
                 If cDrillEtchFactors.Count Then
                     Dim bOverlap As Boolean = GetDrillRangeOverlapStatus(DEF_New, cDrillEtchFactors)
                     If bOverlap Then Exit Sub
 
                     cDrillEtchFactors.Add(DEF_New)
-                Else : cDrillEtchFactors.Add(DEF_New)
+                Else
+                    Dim DEF_NonPlated As DrillEtchFactor = New DrillEtchFactor
+                    DEF_NonPlated.Units = DEF_New.Units
+                    cDrillEtchFactors.Add(DEF_NonPlated)
+                    cDrillEtchFactors.Add(DEF_New)
                 End If
 
                 CreateDrillRangeLabelsFromCollection(cDrillEtchFactors)
@@ -319,8 +323,9 @@ Public Class EditDrillEtchProfiles
                     cboUnits.SelectedItem = cDrillEtchFactors.Item(0).Units
                 End If
                 Dim defNonPlated As DrillEtchFactor
-                ' Item 0 holds the non-plated factor, and its units choose the display format.
-                defNonPlated = cDrillEtchFactors.Item(0)
+                ' Item 0 holds the non-plated factor, and its units choose the display format. A
+                ' profile with no entries shows no rows and leaves the factor as it is.
+                defNonPlated = If(cDrillEtchFactors.Count > 0, cDrillEtchFactors.Item(0), New DrillEtchFactor)
                 Select Case defNonPlated.Units
                     Case "in"
                         txtNonPlatedEtchFactor.Text = _
@@ -343,12 +348,12 @@ Public Class EditDrillEtchProfiles
 
             Case "cboUnits" '  passed
                 ' ConvertUnits rescales every entry, index 0 included, so the non-plated factor is
-                ' re-read from item 0 afterwards. An old unit that matches no case, such as the
-                ' initial empty string, leaves all values as they are.
+                ' re-read from item 0 afterwards, when there is one. An old unit that matches no
+                ' case, such as the initial empty string, leaves all values as they are.
                 ConvertUnits(strOldUnits, cboSender.SelectedItem.ToString)
                 strOldUnits = cboSender.SelectedItem.ToString
                 Dim defNonPlated As DrillEtchFactor
-                defNonPlated = cDrillEtchFactors.Item(0)
+                defNonPlated = If(cDrillEtchFactors.Count > 0, cDrillEtchFactors.Item(0), New DrillEtchFactor)
                 Select Case defNonPlated.Units
                     Case "in"
                         txtNonPlatedEtchFactor.Text = _
@@ -545,7 +550,8 @@ Public Class EditDrillEtchProfiles
     Private Sub CreateDrillRangeLabelsFromCollection( _
             ByVal cdrDrillEtchFactors As Collection(Of DrillEtchFactor))
         ' All row labels are rebuilt from scratch on every change, so row indices always match the
-        ' current collection order.
+        ' current collection order. The old labels are freed.
+        For intIndex As Integer = pnlLeft.Controls.Count - 1 To 0 Step -1 : pnlLeft.Controls(intIndex).Dispose() : Next
         If pnlLeft.Controls.Count Then pnlLeft.Controls.Clear()
 
         Dim strText As String = ""

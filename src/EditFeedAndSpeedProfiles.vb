@@ -175,12 +175,15 @@ Public Class EditFeedAndSpeedProfiles
                 Else
                     ' Add a new row to the collection
                     ctsiToolInfo.Add(Tool)
-                    ' Increment the selected index so the new row show as selected
-                    intSelectedIndex += 1
                 End If
 
                 ' Sort the collection in case the user has edited or deleted a row or added a row
                 ctsiToolInfo = C.SortFeedAndSpeedValues(ctsiToolInfo)
+
+                ' The new or updated drill is the selected row, wherever the sort put it
+                For intValue As Integer = 0 To ctsiToolInfo.Count - 1
+                    If ctsiToolInfo.Item(intValue).Diameter = Tool.Diameter Then intSelectedIndex = intValue
+                Next
 
                 ' Draw the rows to reflect the new sorted order
                 DrawDrillRows()
@@ -202,8 +205,10 @@ Public Class EditFeedAndSpeedProfiles
 
                 Select Case rslt
                     Case Windows.Forms.DialogResult.Yes
+                        For intIndex As Integer = pnlToolRows.Controls.Count - 1 To 0 Step -1 : pnlToolRows.Controls(intIndex).Dispose() : Next
                         If pnlToolRows.Controls.Count <> 0 Then pnlToolRows.Controls.Clear()
                         If ctsiToolInfo.Count <> 0 Then ctsiToolInfo.Clear()
+                        intSelectedIndex = -1
                     Case Windows.Forms.DialogResult.No
                         ' do nothing
                 End Select
@@ -211,10 +216,13 @@ Public Class EditFeedAndSpeedProfiles
                 ClearTextBoxes()
                 DetermineButtonEnableStatus()
             ' This branch indexes with intSelectedIndex. The button is only enabled by
-            ' DetermineButtonEnableStatus when intSelectedIndex is not -1.
+            ' DetermineButtonEnableStatus when intSelectedIndex is not -1, and the deleted row
+            ' leaves nothing selected.
             Case "btnDeleteSelected"
                 ' Remove the currently selected row from the collection
                 ctsiToolInfo.RemoveAt(intSelectedIndex)
+                intSelectedIndex = -1
+                ClearTextBoxes()
 
                 ' Sort the collection in case the user has edited or deleted a row or added a row
                 ctsiToolInfo = C.SortFeedAndSpeedValues(ctsiToolInfo)
@@ -249,13 +257,19 @@ Public Class EditFeedAndSpeedProfiles
                 End If
             Case "btnUpdateSelected"
                 Dim Tool As New ToolInfo
-                Tool.Diameter = C.c2dbl(txtDiameter.Text, ciCurrentCulture)
-                Tool.Feed = C.c2dbl(txtFeed.Text, ciCurrentCulture)
-                Tool.Speed = CInt(txtSpeed.Text)
-                Tool.Retract = C.c2dbl(txtRetract.Text, ciCurrentCulture)
-                Tool.ZOffset = C.c2dbl(txtZOffset.Text, ciCurrentCulture)
-                Tool.TableFeed = C.c2dbl(txtTableFeed.Text, ciCurrentCulture)
-                Tool.MaxHits = CInt(txtMaxHits.Text)
+                ' As in Add New, text that fails to convert shows the message and changes nothing.
+                Try
+                    Tool.Diameter = C.c2dbl(txtDiameter.Text, ciCurrentCulture)
+                    Tool.Feed = C.c2dbl(txtFeed.Text, ciCurrentCulture)
+                    Tool.Speed = CInt(txtSpeed.Text)
+                    Tool.Retract = C.c2dbl(txtRetract.Text, ciCurrentCulture)
+                    Tool.ZOffset = C.c2dbl(txtZOffset.Text, ciCurrentCulture)
+                    Tool.TableFeed = C.c2dbl(txtTableFeed.Text, ciCurrentCulture)
+                    Tool.MaxHits = CInt(txtMaxHits.Text)
+                Catch ex As Exception
+                    MessageBox.Show(ex.Message)
+                    Exit Sub
+                End Try
 
 
                 ' Check to see if Diameter already exists
@@ -701,6 +715,9 @@ Public Class EditFeedAndSpeedProfiles
                     txtBox.SelectAll()
                 End Try
         End Select
+
+        ' Typed values take effect on the buttons when the focus moves on
+        DetermineButtonEnableStatus()
     End Sub
 
     ''' <summary>
@@ -989,6 +1006,11 @@ Public Class EditFeedAndSpeedProfiles
                     ToolDataRow.TableFeed /= 1000 '(1000mm = 1m)
             End Select
         Next
+        ' The values are now in inches or meters per minute, and the header says so.
+        Select Case strUnits_Feed
+            Case "( ft / min )" : strUnits_Feed = "( in / min )"
+            Case "( mm / min )" : strUnits_Feed = "( m / min )"
+        End Select
         ' Done with conversions
 
         ' Return results
@@ -1050,7 +1072,8 @@ Public Class EditFeedAndSpeedProfiles
     ''' branch all split on "_" and parse that number, so the naming format must not change.
     ''' </summary>
     Private Sub DrawDrillRows()
-        ' If the collection already has data remove it
+        ' If the collection already has data remove it, and free the old labels
+        For intIndex As Integer = pnlToolRows.Controls.Count - 1 To 0 Step -1 : pnlToolRows.Controls(intIndex).Dispose() : Next
         If pnlToolRows.Controls.Count <> 0 Then pnlToolRows.Controls.Clear()
         Dim ToolData As ToolInfo = Nothing
 
@@ -1297,8 +1320,8 @@ Public Class EditFeedAndSpeedProfiles
         ' Depending on what is in the textboxes other buttons may or may not be enabled
         If pnlToolRows.Controls.Count <> 0 Then btnDeleteAll.Enabled = True
 
-        If intSelectedIndex <> -1 AndAlso _
-           txtDiameter.TextLength <> 0 AndAlso _
+        ' Add New needs only the values; Update and Delete Selected also need a selected row
+        If txtDiameter.TextLength <> 0 AndAlso _
            txtSpeed.TextLength <> 0 AndAlso _
            txtFeed.TextLength <> 0 AndAlso _
            txtRetract.TextLength <> 0 AndAlso _
@@ -1306,8 +1329,10 @@ Public Class EditFeedAndSpeedProfiles
            txtMaxHits.TextLength <> 0 _
         Then
             btnAddNew.Enabled = True
-            btnDeleteSelected.Enabled = True
-            btnUpdateSelected.Enabled = True
+            If intSelectedIndex <> -1 Then
+                btnDeleteSelected.Enabled = True
+                btnUpdateSelected.Enabled = True
+            End If
         End If
     End Sub
 End Class

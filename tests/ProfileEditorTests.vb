@@ -26,25 +26,39 @@ Public Class FeedAndSpeedEditorTests
         RunUI(Sub()
                   FreshFolders()
                   Dim astrLoaded() As String = Nothing, astrAdded() As String = Nothing, strFeed As String = "", astrDeleted() As String = Nothing, strTableFeed As String = ""
-                  Dim intAfterDeleteAll As Integer = -1
+                  Dim intAfterDeleteAll As Integer = -1, blnUpdateAfterDeleteAll As Boolean = True, astrFirst() As String = Nothing
                   InEditor(Sub(f)
                                f.cboSelectExistingProfile.SelectedItem = "FR4_HITG"
                                astrLoaded = Diameters(f)
-                               ClickRow(f, "0.0315")
+                               ClickRow(f, "0.0135")
                                f.txtDiameter.Text = "0.033"
                                f.txtTableFeed.Text = "7"
+                               ' The added drill is the selected row for the updates below.
                                f.btnAddNew.PerformClick()
                                astrAdded = Diameters(f)
                                strTableFeed = f.pnlToolRows.Controls("lblTableFeed_" & Array.IndexOf(astrAdded, "0.033")).Text
-                               ClickRow(f, "0.033")
                                f.txtFeed.Text = "55"
+                               f.txtSpeed.Text = "99999999999"
+                               AnswerMessageBox()
+                               f.btnUpdateSelected.PerformClick()
+                               f.txtSpeed.Text = "146"
                                f.btnUpdateSelected.PerformClick()
                                strFeed = f.pnlToolRows.Controls("lblFeed_" & Array.IndexOf(Diameters(f), "0.033")).Text
+                               ' The second click finds nothing selected.
+                               f.btnDeleteSelected.PerformClick()
                                f.btnDeleteSelected.PerformClick()
                                astrDeleted = Diameters(f)
+                               ClickRow(f, "0.02")
                                AnswerMessageBox("Yes")
                                f.btnDeleteAll.PerformClick()
                                intAfterDeleteAll = Diameters(f).Length
+                               For Each txt As TextBox In {f.txtDiameter, f.txtFeed, f.txtSpeed, f.txtRetract, f.txtZOffset, f.txtTableFeed, f.txtMaxHits}
+                                   txt.Text = "5"
+                               Next
+                               Raise(f.txtMaxHits, "OnLeave", EventArgs.Empty)
+                               blnUpdateAfterDeleteAll = f.btnUpdateSelected.Enabled
+                               f.btnAddNew.PerformClick()
+                               astrFirst = Diameters(f)
                            End Sub)
                   Assert.Equal("FR4_HITG", My.Settings.FeedAndSpeedProfileFileName)
                   Assert.Equal(12, astrLoaded.Length)
@@ -53,6 +67,8 @@ Public Class FeedAndSpeedEditorTests
                   Assert.Equal({"55", "7"}, {strFeed, strTableFeed})
                   Assert.Equal(astrLoaded, astrDeleted)
                   Assert.Equal(0, intAfterDeleteAll)
+                  Assert.False(blnUpdateAfterDeleteAll)
+                  Assert.Equal({"5"}, astrFirst)
               End Sub)
     End Sub
 
@@ -201,7 +217,9 @@ Public Class DrillEtchEditorTests
         RunUI(Sub()
                   FreshFolders()
                   Dim astrIn() As String = Nothing, astrMils() As String = Nothing, strNonPlated As String = "", astrFine() As String = Nothing, astrBack() As String = Nothing
+                  Dim astrFromEmpty() As String = Nothing
                   File.WriteAllText(Path.Combine(My.Settings.DrillEtchProfilesDirectory, "Fine.dep"), "0.0|0.0|0.02|mm" & vbCrLf & "0.1|0.5|0.03|mm" & vbCrLf)
+                  File.WriteAllText(Path.Combine(My.Settings.DrillEtchProfilesDirectory, "Empty.dep"), "")
                   InEditor(Sub(f)
                                f.cboDrillEtchProfile.SelectedItem = "Default"
                                astrIn = Rows(f)
@@ -213,12 +231,18 @@ Public Class DrillEtchEditorTests
                                astrBack = Rows(f)
                                f.cboDrillEtchProfile.SelectedItem = "Fine"
                                astrFine = Rows(f)
+                               ' A profile with no entries: units change, then the first range is a row.
+                               f.cboDrillEtchProfile.SelectedItem = "Empty"
+                               f.cboUnits.SelectedItem = "mils"
+                               AddRange(f, "10", "20", "2")
+                               astrFromEmpty = Rows(f)
                            End Sub)
                   Assert.Equal({"0.0010-0.0295=0.0020", "0.0296-0.0625=0.0030", "0.0626-0.2500=0.0040"}, astrIn)
                   Assert.Equal({"1.0-29.5=2.0", "29.6-62.5=3.0", "62.6-250.0=4.0"}, astrMils)
                   Assert.Equal("2.0", strNonPlated)
                   Assert.Equal(astrIn, astrBack)
                   Assert.Equal({"0.10-0.50=0.03"}, astrFine)
+                  Assert.Equal({"10.0-20.0=2.0"}, astrFromEmpty)
               End Sub)
     End Sub
 
