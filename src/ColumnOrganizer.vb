@@ -485,10 +485,10 @@ Public Class ColumnOrganizer
                 ' Move on to the next row of the raw data.
                 intSelectedRowIndex += 1
 
-                ' This check fires once the new index plus one reaches Count. With five raw lines,
-                ' the press that reaches index 4 already shows "No More Rows". The index keeps
+                ' This check fires once the new index reaches Count. With five raw lines, index 4
+                ' shows the last line and the next press shows "No More Rows". The index keeps
                 ' rising on further presses until Show First Line resets it to 0.
-                If m_DrillInfoData.Count <= (intSelectedRowIndex + 1) Then
+                If m_DrillInfoData.Count <= intSelectedRowIndex Then
                     lblRawData.Text = "No More Rows"
                 Else
                     lblRawData.Text = m_DrillInfoData(intSelectedRowIndex)
@@ -784,8 +784,16 @@ Public Class ColumnOrganizer
         ' Clear all the current first row labels.
         If pnlFirstRow.Controls.Count <> 0 Then pnlFirstRow.Controls.Clear()
 
-        ' Clear all status labels.
+        ' Clear all status labels, and the columns they showed, which were set for the old split.
         ClearStatusLabels()
+        intSelectedColumnIndex = -1
+        intDiameterIndex = -1
+        intFeedIndex = -1
+        intSpeedIndex = -1
+        intRetractIndex = -1
+        intZOffsetIndex = -1
+        intTableFeedIndex = -1
+        intMaxHitsIndex = -1
 
         ' Now turn off all the buttons.
         DetermineButtonEnableStatus()
@@ -795,9 +803,9 @@ Public Class ColumnOrganizer
         Dim StrHeadersArray() As String = Nothing
         Dim StrFirstRowArray() As String = Nothing
         Dim g As Graphics = CreateGraphics()
-        ' Labels are drawn only when there are more than two raw lines. With two or fewer, the
-        ' panels stay empty, no column can be selected and OK stays disabled.
-        If m_DrillInfoData.Count > 2 Then
+        ' Labels are drawn only when there are at least two raw lines. With fewer, the panels stay
+        ' empty, no column can be selected and OK stays disabled.
+        If m_DrillInfoData.Count > 1 Then
             ' Only build the header array if the first row has headers.
             If optHeaders_Yes.Checked = True Then
                 strHeader = m_DrillInfoData(0).Trim
@@ -808,6 +816,8 @@ Public Class ColumnOrganizer
                 ' Header" is handled as if there were none.
                 strHeader = "No Header"
                 strFirstDataRow = m_DrillInfoData(0).Trim
+                ' The header labels are blank, and a column is picked by its first-row value.
+                StrHeadersArray = Enumerable.Repeat("", strFirstDataRow.Split(charSeparationCharacter).Length).ToArray
             End If
 
             ' Set the first row array to show the first line of text.
@@ -831,7 +841,7 @@ Public Class ColumnOrganizer
             ' This defines the left position of the next label.
             Dim intColumnPosition As Integer = 0
             ' Now show the header and the first data row.
-            If strHeader <> "No Header" Then
+            If StrHeadersArray IsNot Nothing Then
                 For counter As Integer = 0 To intMaxColumnsToDisplay - 1
                     ' Processing each column.
                     ' First get the label to show.
@@ -890,6 +900,7 @@ Public Class ColumnOrganizer
             End If
 
         End If
+        g.Dispose()
 
         ' If all went well return an OK.
         Return strReturnValue
@@ -967,8 +978,9 @@ Public Class ColumnOrganizer
 
     ''' <summary>
     ''' Returns "OK" or "Problems", and only "OK" lets btnOK close the dialog. Each run clears and
-    ''' refills ToolInformation, and rows with failed fields are still added. After a "Problems"
-    ''' result, the collection holds this run's records until the next OK.
+    ''' refills ToolInformation, and rows with failed fields are still added; rows too short for a
+    ''' set column are not. After a "Problems" result, the collection holds this run's records
+    ''' until the next OK.
     ''' </summary>
     Private Function BuildFeedAndSpeedCollection() As String
 
@@ -1021,13 +1033,16 @@ Public Class ColumnOrganizer
 
             ' Make sure the feed, speed, etc is populated correctly. 
             ' Set the Diameter.
-            ' If this is 3 or less columns there is a problem.
-            If strColumns.GetUpperBound(0) <= 3 Then cstrProblemRows.Add("Row Number = " & strRowNumber & "   " & strRowOfInformation)
+            ' If this is 3 or less columns, or too few for a column that was set, there is a
+            ' problem, and the row is reported and left out.
+            If strColumns.GetUpperBound(0) <= 3 OrElse strColumns.GetUpperBound(0) < {intDiameterIndex, intFeedIndex, intSpeedIndex, intRetractIndex, intZOffsetIndex, intTableFeedIndex, intMaxHitsIndex}.Max Then
+                cstrProblemRows.Add("Row Number = " & strRowNumber & "   " & strRowOfInformation)
+                Continue For
+            End If
 
-            ' A row with four or fewer fields (upper bound 3 or less) has just been reported, yet
-            ' it still goes on to be parsed. The code treats PositiveInfinity from c2dbl as a
-            ' failed parse and retries with en-US, so each double field is tried under the current
-            ' culture first. A field that fails both tries is reported and keeps PositiveInfinity.
+            ' The code treats PositiveInfinity from c2dbl as a failed parse and retries with
+            ' en-US, so each double field is tried under the current culture first. A field that
+            ' fails both tries is reported and keeps PositiveInfinity.
             clsToolInformation.Diameter = C.c2dbl(strColumns(intDiameterIndex), ciCurrentCulture)
             If clsToolInformation.Diameter = Double.PositiveInfinity Then
                 ' Try the default US.

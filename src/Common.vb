@@ -72,12 +72,12 @@ Public Class Common
         For intLine As Integer = 1 To cstrFileContents.Count - 1
             Dim strParsedLine() As String = cstrFileContents(intLine).Trim.Split(charSC)
             Dim tsiCurrentToolInfo As New ToolInfo
-            ' c2dbl reports a failed parse as PositiveInfinity instead of throwing. The en-US
-            ' retry in the Catch below therefore runs only when this block throws.
+            ' c2dbl reports a failed parse as PositiveInfinity instead of throwing, so each Try
+            ' throws on it and its Catch retries the field in en-US before it reports it.
             Try 'Try to read in the "Diameter" value
                 blnConversionError = False
                 tsiCurrentToolInfo.Diameter = c2dbl(strParsedLine(0).Trim, ciCultureInfo)
-                If tsiCurrentToolInfo.Diameter = Double.PositiveInfinity Then blnConversionError = True
+                If tsiCurrentToolInfo.Diameter = Double.PositiveInfinity Then Throw New FormatException
             Catch ex As Exception
                 Try
                     tsiCurrentToolInfo.Diameter = c2dbl(strParsedLine(0).Trim, ci_US)
@@ -96,7 +96,7 @@ Public Class Common
             Try 'Try to read in the "Feed" value
                 blnConversionError = False
                 tsiCurrentToolInfo.Feed = c2dbl(strParsedLine(1).Trim, ciCultureInfo)
-                If tsiCurrentToolInfo.Feed = Double.PositiveInfinity Then blnConversionError = True
+                If tsiCurrentToolInfo.Feed = Double.PositiveInfinity Then Throw New FormatException
             Catch ex As Exception
                 Try
                     tsiCurrentToolInfo.Feed = c2dbl(strParsedLine(1).Trim, ci_US)
@@ -126,7 +126,7 @@ Public Class Common
             Try 'Try to read in the "Retract" value
                 blnConversionError = False
                 tsiCurrentToolInfo.Retract = c2dbl(strParsedLine(3).Trim, ciCultureInfo)
-                If tsiCurrentToolInfo.Retract = Double.PositiveInfinity Then blnConversionError = True
+                If tsiCurrentToolInfo.Retract = Double.PositiveInfinity Then Throw New FormatException
             Catch ex As Exception
                 Try
                     tsiCurrentToolInfo.Retract = c2dbl(strParsedLine(3).Trim, ci_US)
@@ -142,12 +142,13 @@ Public Class Common
                 End If
             End Try
 
-            ' Field 4 is read into a local so the message below can show the raw text.
-            Dim strZOffsetValue As String = strParsedLine(4).Trim
+            ' Field 4 is read into a local so the message below can show the raw text. A line
+            ' that ends before it gets an empty value, which is reported.
+            Dim strZOffsetValue As String = If(strParsedLine.Length > 4, strParsedLine(4).Trim, "")
             Try 'Try to read in the "ZOffset" value
                 blnConversionError = False
                 tsiCurrentToolInfo.ZOffset = c2dbl(strZOffsetValue, ciCultureInfo)
-                If tsiCurrentToolInfo.ZOffset = Double.PositiveInfinity Then blnConversionError = True
+                If tsiCurrentToolInfo.ZOffset = Double.PositiveInfinity Then Throw New FormatException
             Catch ex As Exception
                 Try
                     tsiCurrentToolInfo.ZOffset = c2dbl(strZOffsetValue, ci_US)
@@ -166,7 +167,7 @@ Public Class Common
             Try 'Try to read in the "TableFeed" value
                 blnConversionError = False
                 tsiCurrentToolInfo.TableFeed = c2dbl(strParsedLine(5).Trim, ciCultureInfo)
-                If tsiCurrentToolInfo.TableFeed = Double.PositiveInfinity Then blnConversionError = True
+                If tsiCurrentToolInfo.TableFeed = Double.PositiveInfinity Then Throw New FormatException
             Catch ex As Exception
                 Try
                     tsiCurrentToolInfo.TableFeed = c2dbl(strParsedLine(5).Trim, ci_US)

@@ -26,6 +26,8 @@ Partial Public Class SetSeparationCharacter
                     ' CChar keeps only the first character of the text. If the conversion or the
                     ' save fails, the message is shown and the dialog returns Abort instead of OK.
                     My.Settings.SeparationCharacter = CChar(txtSeparationCharacter.Text)
+                    ' The character joins the list only when the dialog is confirmed.
+                    If Not My.Settings.SeparationCharacters.Contains(My.Settings.SeparationCharacter.ToString) Then My.Settings.SeparationCharacters.Add(My.Settings.SeparationCharacter.ToString)
                     My.Settings.Save()
                     Me.DialogResult = Windows.Forms.DialogResult.OK
                 Catch ex As Exception
@@ -59,8 +61,8 @@ Partial Public Class SetSeparationCharacter
 		Select Case txt.Name
 			Case "txtSeparationCharacter"
                 ' TextLength is the length before this key is inserted, so the limit is checked
-                ' against the text already in the box.
-                If txt.TextLength > 1 Then
+                ' against the text already in the box that the key does not replace.
+                If txt.TextLength - txt.SelectionLength > 0 AndAlso Not Char.IsControl(kea.KeyChar) Then
                     Beep()
                     kea.Handled = True
                     txt.Focus()
@@ -85,15 +87,10 @@ Partial Public Class SetSeparationCharacter
                             MessageBox.Show("""" & separationCharacter.ToString & """ already exists." & vbCrLf & vbCrLf &
                                             "Please choose another separation character.", "Duplicate Separation Character",
                                             MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            kea.Handled = True
                             txt.SelectAll()
                             txt.Focus()
                             Exit Sub
-                        Else
-                            ' An accepted key is added to the list and saved at once, even if the
-                            ' dialog is later cancelled.
-                            My.Settings.SeparationCharacters.Add(separationCharacter.ToString)
-                            My.Settings.SeparationCharacter = separationCharacter
-                            My.Settings.Save()
                         End If
                     Catch ex As Exception
                         MessageBox.Show(ex.Message)

@@ -611,11 +611,9 @@ Public Class ToolCodes
 
                     For Each ti As ToolInfo In ctsiToolSetupInfo
 
-                        ' A tool with ClosestDiameter 0 cancels the close, but earlier tools in
-                        ' the list have already had Diameter replaced in memory by then.
-                        If ti.ClosestDiameter <> 0 Then
-                            ti.Diameter = ti.ClosestDiameter
-                        Else
+                        ' A tool with ClosestDiameter 0 cancels the close before any Diameter is
+                        ' replaced.
+                        If ti.ClosestDiameter = 0 Then
                             strMessage = "The ""Closest Diameter"" of T" + ti.ToolNumber.ToString + " is 0.0" + vbCrLf + vbCrLf
                             strMessage += "Cannot continue; operation will be cancelled."
                             strCaption = "Error - Invalid Tool Diameter"
@@ -623,6 +621,10 @@ Public Class ToolCodes
                             Exit Sub
                         End If
 
+                    Next ti
+
+                    For Each ti As ToolInfo In ctsiToolSetupInfo
+                        ti.Diameter = ti.ClosestDiameter
                     Next ti
 
                 End If
@@ -855,7 +857,9 @@ Public Class ToolCodes
     Private Sub dgToolCodes_CellContentDoubleClick(ByVal sender As Object, _
       ByVal e As DataGridViewCellEventArgs)
 
-        ' GetToolInfo works from SelectedRows, so the clicked row is selected first.
+        ' GetToolInfo works from SelectedRows, so the clicked row is selected first. A header's
+        ' text has no row.
+        If e.RowIndex < 0 Then Exit Sub
         dgToolCodes.Rows(e.RowIndex).Selected = True
         GetToolInfo()
 
@@ -1060,18 +1064,6 @@ Public Class ToolCodes
 
         PopulateFormFromStringCollection()
 
-        If ctsiOriginalToolSetupInfo.Count <> 0 Then
-
-            ctsiOriginalToolSetupInfo.Clear()
-
-        End If
-
-        For Each ti In ctsiToolSetupInfo
-
-            ctsiOriginalToolSetupInfo.Add(ti.Copy)
-
-        Next ti
-
         Me.blnDontRespondToChanges = True
 
         ' An "Error" reply from the host leaves the list empty, so a table of 255 default tools is
@@ -1083,6 +1075,19 @@ Public Class ToolCodes
                 InitializeToolTable()
 
         End Select
+
+        ' The originals are the table shown, the default one included when the host gave none.
+        If ctsiOriginalToolSetupInfo.Count <> 0 Then
+
+            ctsiOriginalToolSetupInfo.Clear()
+
+        End If
+
+        For Each ti In ctsiToolSetupInfo
+
+            ctsiOriginalToolSetupInfo.Add(ti.Copy)
+
+        Next ti
 
         ' "C:\" is the value treated as unset; it is replaced by a per-user folder under local
         ' application data. Settings are saved here only when the folder had to be created and
@@ -1637,6 +1642,9 @@ Public Class ToolCodes
 
             Next intIndex
 
+            ' A run that the last row opened ends at that row.
+            If strSelectedRows.EndsWith("-") Then strSelectedRows += intKeepMeStraight.ToString
+
             Return strSelectedRows
 
         End If
@@ -2042,9 +2050,9 @@ Public Class ToolCodes
 
                                 Dim strExtraStuff As String = ""
 
-                                For intExtraIndex As Integer = 10 To rowArray.GetUpperBound(0)
+                                For intExtraIndex As Integer = 11 To cstrToolInfoRowElements.Count - 1
 
-                                    strExtraStuff += rowArray(intExtraIndex)
+                                    strExtraStuff += cstrToolInfoRowElements(intExtraIndex)
 
                                 Next intExtraIndex
 

@@ -154,8 +154,11 @@ NumberNotValid:
 
             Case "txtNewToolNumber"
 
-                ' Focus goes back to the box until its value passes the same check OK uses.
-                If CheckIfNewToolNumberValid() Then Exit Sub
+                ' Focus goes back to the box until its value passes the same check OK uses, unless
+                ' the focus went to Cancel or Cancel is being clicked.
+                If ActiveControl Is btnCancel OrElse (MouseButtons = MouseButtons.Left AndAlso _
+                    btnCancel.RectangleToScreen(btnCancel.ClientRectangle).Contains(MousePosition)) OrElse _
+                    CheckIfNewToolNumberValid() Then Exit Sub
 
                 textbox.SelectAll()
                 textbox.Focus()
@@ -214,10 +217,10 @@ NumberNotValid:
                 Return False
             End If
 
-            ' Only the upper limit is checked here: 255 is accepted and 256 is rejected.
-            If m_NewToolNumber > 255 Then
+            ' Tool numbers run from 1 to 255.
+            If m_NewToolNumber < 1 OrElse m_NewToolNumber > 255 Then
                 strMessage = "You cannot choose a tool number" & vbCrLf
-                strMessage &= "larger than 255." & vbCrLf & vbCrLf
+                strMessage &= "smaller than 1 or larger than 255." & vbCrLf & vbCrLf
                 strMessage &= "Please try again."
                 strCaption = "Invalid New Tool Number"
                 MessageBox.Show(strMessage, strCaption, MessageBoxButtons.OK, MessageBoxIcon.Error)

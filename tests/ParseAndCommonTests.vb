@@ -68,6 +68,12 @@ Public Class CommonTests
         ti = C.BuildToolInfoCollection(1, "|"c, cstrDE, "mm", "de-DE")(0)
         Assert.Equal({0.8, 2.5, 12.7, 0.13}, {ti.Diameter, ti.Feed, ti.Retract, ti.ZOffset})
         Assert.Equal("mm", ti.Units)
+        ' A field that is no number in either culture is reported, and the read stops before it.
+        Dim cstrBad As New Collection(Of String) From {Header, "0.0315|100|60|500|0.005|0|1000", "0.04|fast|60|500|0.005|0|1000", "0.05|100|60|500|0.005|0|1000"}
+        RunUI(Sub()
+                  AnswerMessageBox()
+                  Assert.Equal({0.0315}, C.BuildToolInfoCollection(1, "|"c, cstrBad, "in", "en-US").Select(Function(t) t.Diameter).ToArray)
+              End Sub)
     End Sub
 
     <Theory>

@@ -123,6 +123,16 @@ Public Class FeedAndSpeedEditorTests
               End Sub)
     End Sub
 
+    ''' <summary>Clicks the labels of columns 0 to 5 and sets them as diameter, speed, feed, retract, Z offset and max hits.</summary>
+    Private Sub AssignColumns(ByVal co As ColumnOrganizer, ByVal pnl As Panel, ByVal strLabel As String)
+        For Each kv In {New With {.Col = 0, .Btn = co.btnSetDiameterColumn}, New With {.Col = 1, .Btn = co.btnSetSpeedColumn},
+                        New With {.Col = 2, .Btn = co.btnSetFeedColumn}, New With {.Col = 3, .Btn = co.btnSetRetractColumn},
+                        New With {.Col = 4, .Btn = co.btnSetZOffsetColumn}, New With {.Col = 5, .Btn = co.btnSetMaxHitsColumn}}
+            Raise(pnl.Controls(strLabel & kv.Col), "OnClick", EventArgs.Empty)
+            kv.Btn.PerformClick()
+        Next
+    End Sub
+
     <Fact>
     Public Sub BrowseOrganizesTheColumnsOfAnotherFileWithANewSeparator()
         RunUI(Sub()
@@ -130,10 +140,15 @@ Public Class FeedAndSpeedEditorTests
                   Dim strImport As String = Path.Combine(strDir, "drills.csv")
                   Dim strSaved As String = Path.Combine(My.Settings.FeedAndSpeedProfilesDirectory, "Drills.fsp")
                   File.WriteAllLines(strImport, {"Size;RPM;Feed;Up;Z;Hits", "0.5;120;1.5;10;0.1;800", "0.8;100;2.5;10;0.1;900"})
+                  Dim keaListed As New KeyPressEventArgs("|"c)
                   InEditor(Sub(f)
                                AnswerFileDialog(strImport)
                                Answer(Of ColumnOrganizer)(Sub(co)
                                                               Answer(Of SetSeparationCharacter)(Sub(ssc)
+                                                                                                    AnswerMessageBox()
+                                                                                                    Raise(ssc.txtSeparationCharacter, "OnKeyPress", keaListed)
+                                                                                                    ' Typed, deleted and typed again.
+                                                                                                    Raise(ssc.txtSeparationCharacter, "OnKeyPress", New KeyPressEventArgs(";"c))
                                                                                                     Raise(ssc.txtSeparationCharacter, "OnKeyPress", New KeyPressEventArgs(";"c))
                                                                                                     ssc.txtSeparationCharacter.Text = ";"
                                                                                                     ssc.btnOK.PerformClick()
@@ -141,12 +156,7 @@ Public Class FeedAndSpeedEditorTests
                                                               co.cboSeparationCharacter.SelectedIndex = 0
                                                               co.cboUnits_DiameterZOffset.SelectedItem = "mm"
                                                               co.cboUnits_FeedRetract.SelectedItem = "( m / min )"
-                                                              For Each kv In {New With {.Col = 0, .Btn = co.btnSetDiameterColumn}, New With {.Col = 1, .Btn = co.btnSetSpeedColumn},
-                                                                              New With {.Col = 2, .Btn = co.btnSetFeedColumn}, New With {.Col = 3, .Btn = co.btnSetRetractColumn},
-                                                                              New With {.Col = 4, .Btn = co.btnSetZOffsetColumn}, New With {.Col = 5, .Btn = co.btnSetMaxHitsColumn}}
-                                                                  Raise(co.pnlHeader.Controls("lblHeader_" & kv.Col), "OnClick", EventArgs.Empty)
-                                                                  kv.Btn.PerformClick()
-                                                              Next
+                                                              AssignColumns(co, co.pnlHeader, "lblHeader_")
                                                               co.btnOK.PerformClick()
                                                           End Sub)
                                AnswerFileDialog(strSaved)
@@ -154,10 +164,36 @@ Public Class FeedAndSpeedEditorTests
                                AnswerMessageBox()
                                f.btnBrowse.PerformClick()
                            End Sub)
+                  Assert.True(keaListed.Handled)
                   Assert.Equal(";", My.Settings.SeparationCharacter.ToString)
                   Dim astrLines() As String = File.ReadAllLines(strSaved)
                   Assert.Contains("UNITS_DIAMETER=mm|UNITS_FEED=( m / min )", astrLines(0))
                   Assert.Equal({"0.5|1.5|120|10|0.1|0|800", "0.8|2.5|100|10|0.1|0|900"}, astrLines.Skip(1).ToArray)
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ColumnOrganizer_FileWithoutHeaderIsMappedAndAShortRowIsReported()
+        RunUI(Sub()
+                  FreshFolders()
+                  My.Settings.SeparationCharacters.Add(";")
+                  Dim adblRead() As Double = Nothing, blnOpen As Boolean = False
+                  Answer(Of ColumnOrganizer)(Sub(co)
+                                                 co.optHeaders_No.Checked = True
+                                                 co.cboSeparationCharacter.SelectedItem = ";"
+                                                 AssignColumns(co, co.pnlFirstRow, "lblFirstRow_")
+                                                 AnswerMessageBox()
+                                                 co.btnOK.PerformClick()
+                                                 adblRead = co.ToolInformation.Select(Function(t) t.Diameter).ToArray
+                                                 blnOpen = co.Visible
+                                                 co.btnCancel.PerformClick()
+                                             End Sub)
+                  Using co As New ColumnOrganizer
+                      co.DrillInfoData = New Collection(Of String) From {"0.5;120;1.5;10;0.1;800", "0.8;100;2.5;10;0.1;900", "0.9;100;2.5;10;0.1"}
+                      co.ShowDialog()
+                  End Using
+                  Assert.Equal({0.5, 0.8}, adblRead)
+                  Assert.True(blnOpen)
               End Sub)
     End Sub
 

@@ -131,7 +131,7 @@ Public Class ToolCodesJobTests
                   FreshFolders()
                   Dim host As New FakeHost
                   Using frm As ToolCodes = Open(host)
-                      SelectRows(frm, 0, 1)
+                      SelectRows(frm, 1, 0)
                       Answer(Of ToolSettings)(Sub(f)
                                                   f.txtSpeed.Text = "77"
                                                   f.btnOK.PerformClick()
@@ -140,6 +140,7 @@ Public Class ToolCodesJobTests
                   End Using
                   Dim xml As Xml.XmlDocument = LastTable(host)
                   Assert.Equal({"77", "77", "40"}, {Field(xml, 1, "Speed"), Field(xml, 2, "Speed"), Field(xml, 3, "Speed")})
+                  Assert.Equal("1-2", xml.SelectSingleNode("//SelectedToolRows").InnerText)
                   Assert.Equal({"150", "Via", "0.012"}, {Field(xml, 1, "Feed"), Field(xml, 2, "Type"), Field(xml, 2, "Diameter")})
               End Sub)
     End Sub
@@ -156,6 +157,8 @@ Public Class ToolCodesJobTests
                                                   strTitle = f.Text
                                                   f.btnCancel.PerformClick()
                                               End Sub)
+                      ' A header's text first, which opens nothing. Mono raises no event for it, so its handler is called.
+                      GetType(ToolCodes).GetMethod("dgToolCodes_CellContentDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {frm.dgToolCodes, New DataGridViewCellEventArgs(1, -1)})
                       Raise(frm.dgToolCodes, "OnCellContentDoubleClick", New DataGridViewCellEventArgs(1, 1))
                   End Using
                   Assert.Equal("Tool Settings (T2)", strTitle)

@@ -130,6 +130,32 @@ Public Class ToolCodesMendTests
               End Sub)
     End Sub
 
+    <Fact>
+    Public Sub TranscodeSelected_NumberOutOfRangeIsRefusedAndCancelCloses()
+        RunUI(Sub()
+                  FreshFolders()
+                  Dim host As New FakeHost
+                  Dim blnOpenAfterZero As Boolean = False
+                  Using frm As ToolCodes = Open(host)
+                      SelectRows(frm, 0)
+                      Answer(Of TranscodeTool)(Sub(f)
+                                                   f.txtNewToolNumber.Text = "0"
+                                                   AnswerMessageBox()
+                                                   f.btnOK.PerformClick()
+                                                   blnOpenAfterZero = f.Visible
+                                                   ' Leaving an empty box for Cancel asks nothing.
+                                                   f.txtNewToolNumber.Focus()
+                                                   f.txtNewToolNumber.Text = ""
+                                                   f.btnCancel.Focus()
+                                                   f.btnCancel.PerformClick()
+                                               End Sub)
+                      frm.btnTranscodeSelected.PerformClick()
+                  End Using
+                  Assert.True(blnOpenAfterZero)
+                  Assert.Empty(host.Sent)
+              End Sub)
+    End Sub
+
     ''' <summary>One used tool in mm, 1.02 mm, with feed 30, retract 200 and table feed 12 in mm/s.</summary>
     Private Const MetricTool As String = "mm" & vbCrLf & "1" & vbTab & "Plated" & vbTab & "1.02" & vbTab & "100" & vbTab & "0" & vbTab & "30" & vbTab & "60" & vbTab & "200" & vbTab & "0.005" & vbTab & "1000" & vbTab & "12" & vbCrLf & "1"
 
