@@ -70,7 +70,9 @@ Public Class Common
         Dim ciCultureInfo As New System.Globalization.CultureInfo(strCultureInfoName)
         Dim blnConversionError As Boolean = False
         For intLine As Integer = 1 To cstrFileContents.Count - 1
-            Dim strParsedLine() As String = cstrFileContents(intLine).Trim.Split(charSC)
+            ' Six separators are added so a short line has all seven fields; the missing ones are
+            ' empty and are reported as values that do not convert.
+            Dim strParsedLine() As String = (cstrFileContents(intLine).Trim & New String(charSC, 6)).Split(charSC)
             Dim tsiCurrentToolInfo As New ToolInfo
             ' c2dbl reports a failed parse as PositiveInfinity instead of throwing, so each Try
             ' throws on it and its Catch retries the field in en-US before it reports it.
@@ -142,9 +144,8 @@ Public Class Common
                 End If
             End Try
 
-            ' Field 4 is read into a local so the message below can show the raw text. A line
-            ' that ends before it gets an empty value, which is reported.
-            Dim strZOffsetValue As String = If(strParsedLine.Length > 4, strParsedLine(4).Trim, "")
+            ' Field 4 is read into a local so the message below can show the raw text.
+            Dim strZOffsetValue As String = strParsedLine(4).Trim
             Try 'Try to read in the "ZOffset" value
                 blnConversionError = False
                 tsiCurrentToolInfo.ZOffset = c2dbl(strZOffsetValue, ciCultureInfo)
