@@ -315,14 +315,14 @@ Public Class Common
         Try
             Using filStream As New IO.StreamReader(strDrillEtchFactorFileName)
                 While filStream.Peek <> -1
-                    Dim strDrillEtchFactors() As String = filStream.ReadLine.Split(Global.Microsoft.VisualBasic.ChrW(124))
+                    Dim strDrillEtchFactors() As String = filStream.ReadLine.Split("|"c)
                     Dim newDrillEtchFactor As New DrillEtchFactor
                     ' Commas become dots before parsing with en-US. SaveDrillEtchProfile writes
                     ' numbers with the current culture, so a file saved with decimal commas still
                     ' reads back. With this step, a thousands separator in a value cannot be read.
-                    newDrillEtchFactor.MinimumDiameter = c2dbl(strDrillEtchFactors(0).Trim.Replace(Global.Microsoft.VisualBasic.ChrW(44), Global.Microsoft.VisualBasic.ChrW(46)), ci_US)
-                    newDrillEtchFactor.MaximumDiameter = c2dbl(strDrillEtchFactors(1).Trim.Replace(Global.Microsoft.VisualBasic.ChrW(44), Global.Microsoft.VisualBasic.ChrW(46)), ci_US)
-                    newDrillEtchFactor.Swell = c2dbl(strDrillEtchFactors(2).Trim.Replace(Global.Microsoft.VisualBasic.ChrW(44), Global.Microsoft.VisualBasic.ChrW(46)), ci_US)
+                    newDrillEtchFactor.MinimumDiameter = c2dbl(strDrillEtchFactors(0).Trim.Replace(","c, "."c), ci_US)
+                    newDrillEtchFactor.MaximumDiameter = c2dbl(strDrillEtchFactors(1).Trim.Replace(","c, "."c), ci_US)
+                    newDrillEtchFactor.Swell = c2dbl(strDrillEtchFactors(2).Trim.Replace(","c, "."c), ci_US)
                     newDrillEtchFactor.Units = strDrillEtchFactors(3).Trim
                     cdrDrillEtchFactors.Add(newDrillEtchFactor)
                 End While

@@ -400,8 +400,8 @@ Public Class EditDrillEtchProfiles
             kea.KeyChar = "."c Then
             DetermineButtonEnableStatus()
         Else
-            If kea.KeyChar = CType("-", Char) OrElse kea.KeyChar = CType(",", Char) Then
-            ElseIf kea.KeyChar = CType(vbCr, Char) Then
+            If kea.KeyChar = "-"c OrElse kea.KeyChar = ","c Then
+            ElseIf kea.KeyChar = ControlChars.Cr Then
             Else
                 Beep()
                 kea.Handled = True
@@ -613,7 +613,7 @@ Public Class EditDrillEtchProfiles
             lblDR.Text = strText
 
             AddHandler lblDR.Click, AddressOf lblLabel_Click
-            lblDR.Parent = DirectCast(pnlLeft, Control)
+            lblDR.Parent = pnlLeft
 
             Dim lblEF As New Label
             lblEF.Name = "lblEF_" & intValueOrCounterInFor.ToString
@@ -646,7 +646,7 @@ Public Class EditDrillEtchProfiles
             lblEF.Text = strText
 
             AddHandler lblEF.Click, AddressOf lblLabel_Click
-            lblEF.Parent = DirectCast(pnlLeft, Control)
+            lblEF.Parent = pnlLeft
 
         Next
 
