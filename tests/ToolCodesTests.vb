@@ -20,7 +20,7 @@ Public Class ToolCodesTests
 
 End Class
 
-Public Class ToolCodesMendTests
+Public Class ToolCodesRuleTests
 
     <Fact>
     Public Sub Open_KeepsEditedDefaultProfileAndChosenEtchProfile()
