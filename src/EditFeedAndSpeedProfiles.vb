@@ -128,23 +128,10 @@ Public Class EditFeedAndSpeedProfiles
 
         Select Case strButtonName
             Case "btnAddNew"
-                Dim Tool As New ToolInfo
-
                 ' Any text that fails to convert shows the exception message and aborts before the
                 ' collection is touched.
-                Try
-                    ' Check the values of the textboxes
-                    Tool.Diameter = C.c2dbl(txtDiameter.Text, ciCurrentCulture)
-                    Tool.Feed = C.c2dbl(txtFeed.Text, ciCurrentCulture)
-                    Tool.Speed = CInt(txtSpeed.Text)
-                    Tool.Retract = C.c2dbl(txtRetract.Text, ciCurrentCulture)
-                    Tool.ZOffset = C.c2dbl(txtZOffset.Text, ciCurrentCulture)
-                    Tool.TableFeed = C.c2dbl(txtTableFeed.Text, ciCurrentCulture)
-                    Tool.MaxHits = CInt(txtMaxHits.Text)
-                Catch ex As Exception
-                    MessageBox.Show(ex.Message)
-                    Exit Sub
-                End Try
+                Dim Tool As ToolInfo = GetToolFromTextBoxes()
+                If Tool Is Nothing Then Exit Sub
 
                 ' Check to see if Diameter already exists
                 Dim intDiameter As Integer = -1
@@ -256,20 +243,9 @@ Public Class EditFeedAndSpeedProfiles
                     SaveFeedAndSpeedProfile(strFileNameToSave)
                 End If
             Case "btnUpdateSelected"
-                Dim Tool As New ToolInfo
                 ' As in Add New, text that fails to convert shows the message and changes nothing.
-                Try
-                    Tool.Diameter = C.c2dbl(txtDiameter.Text, ciCurrentCulture)
-                    Tool.Feed = C.c2dbl(txtFeed.Text, ciCurrentCulture)
-                    Tool.Speed = CInt(txtSpeed.Text)
-                    Tool.Retract = C.c2dbl(txtRetract.Text, ciCurrentCulture)
-                    Tool.ZOffset = C.c2dbl(txtZOffset.Text, ciCurrentCulture)
-                    Tool.TableFeed = C.c2dbl(txtTableFeed.Text, ciCurrentCulture)
-                    Tool.MaxHits = CInt(txtMaxHits.Text)
-                Catch ex As Exception
-                    MessageBox.Show(ex.Message)
-                    Exit Sub
-                End Try
+                Dim Tool As ToolInfo = GetToolFromTextBoxes()
+                If Tool Is Nothing Then Exit Sub
 
 
                 ' Check to see if Diameter already exists
@@ -824,6 +800,27 @@ Public Class EditFeedAndSpeedProfiles
                 lblUnits_TableFeed.Text = "( m / min )"
         End Select
     End Sub
+
+    ''' <summary>
+    ''' Reads the seven text boxes into a new tool. Text that fails to convert shows the exception
+    ''' message and gives Nothing.
+    ''' </summary>
+    Private Function GetToolFromTextBoxes() As ToolInfo
+        Dim Tool As New ToolInfo
+        Try
+            Tool.Diameter = C.c2dbl(txtDiameter.Text, ciCurrentCulture)
+            Tool.Feed = C.c2dbl(txtFeed.Text, ciCurrentCulture)
+            Tool.Speed = CInt(txtSpeed.Text)
+            Tool.Retract = C.c2dbl(txtRetract.Text, ciCurrentCulture)
+            Tool.ZOffset = C.c2dbl(txtZOffset.Text, ciCurrentCulture)
+            Tool.TableFeed = C.c2dbl(txtTableFeed.Text, ciCurrentCulture)
+            Tool.MaxHits = CInt(txtMaxHits.Text)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            Return Nothing
+        End Try
+        Return Tool
+    End Function
 
     ''' <summary>
     ''' Clears the textboxes in this form.
